@@ -584,6 +584,7 @@ Public Class Conductor
 
 							Case Else
 								moLog.Add("Unsupported connection type: " & ConnectionType)
+								bGoAhead = False
 						End Select
 
 						'hrm...trim list and put in to list...only works for sql results.
@@ -946,7 +947,7 @@ ConnectionsLoopIncrement:
 
 				'copy html
 				If Trim(PubFilename) = "" Then
-					TempFilename = FSU.GetTempFilename(".html")
+					TempFilename = System.IO.Path.GetFileName(FSU.GetTempFilename(".html"))
 				Else
 					TempFilename = Trim(PubFilename) & ".html"
 				End If

@@ -257,9 +257,10 @@ Public Class HTMLUtil
                         Dim TmpTotal As String
                         TmpTotal = ""
                         Try
-                            ' Average is Total divided by the row count, for example 10 / 4 = 2.5.
-                            ' With no rows the Decimal division throws and the cell stays empty.
-                            TmpTotal = CStr(GridCols(I2 - 1).Total / Tbl.Rows.Count)
+                            ' Average is Total divided by the count of rows shown, for example
+                            ' 10 / 4 = 2.5. With no rows the Decimal division throws and the cell
+                            ' stays empty.
+                            TmpTotal = CStr(GridCols(I2 - 1).Total / Tbl.DefaultView.Count)
                         Catch ex As Exception
                             'for Sql database errors
                         End Try
