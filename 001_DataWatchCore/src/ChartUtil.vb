@@ -61,8 +61,9 @@ Public Class ChartUtil
         Return ""
     End Function
 
-    ' Draws one chart from table tableNumber (1-based): a point per row, X labels from
-    ' xAxisColumn, a series per entry {dataColumn, chartType, yAxisType}.
+    ' Draws one chart from table tableNumber (1-based): a point per row of its view (a burst pass
+    ' shows its own rows), X labels from xAxisColumn, a series per entry {dataColumn, chartType,
+    ' yAxisType}.
     Private Sub AddChart(ByVal charts As ArrayList, ByVal id As String, ByVal tableNumber As String, ByVal location As String, ByVal height As String, ByVal width As String, ByVal xAxisColumn As String, ByVal appearance As String, ByVal series As ArrayList, ByVal dataSet As DataSet, ByVal log As Log)
         log.Add("Generating chart " & id)
         Try
@@ -80,8 +81,8 @@ Public Class ChartUtil
                 oSeries.Name = seriesInfo(0)
                 If seriesInfo(1) <> "" Then oSeries.ChartType = seriesInfo(1)
                 If LCase(seriesInfo(2)) = "secondary" Then oSeries.YAxisType = AxisType.Secondary
-                Dim row As DataRow
-                For Each row In table.Rows
+                Dim row As DataRowView
+                For Each row In table.DefaultView
                     oSeries.Points.AddXY(row(xAxisColumn), row(seriesInfo(0)))
                 Next
                 chart.Series.Add(oSeries)

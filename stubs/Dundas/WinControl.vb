@@ -372,7 +372,9 @@ Namespace WinControl
                 Dim s As WinControl.Series = Series(i)
                 Dim a As Integer = CInt(s.YAxisType)
                 If s.ShadowOffset > 0 Then DrawSeries(g, s, Color.FromArgb(80, 0, 0, 0), Color.Empty, s.ShadowOffset, s.ShadowOffset, plot, min(a), max(a), slot, column, columns)
-                If depth > 0 Then DrawSeries(g, s, ControlPaint.Dark(PaletteColor(i)), Color.Empty, depth, -depth, plot, min(a), max(a), slot, column, columns)
+                For d As Integer = depth To 1 Step -1
+                    DrawSeries(g, s, ControlPaint.Dark(PaletteColor(i)), Color.Empty, d, -d, plot, min(a), max(a), slot, column, columns)
+                Next
                 DrawSeries(g, s, PaletteColor(i), s.BorderColor, 0, 0, plot, min(a), max(a), slot, column, columns)
                 If Kind(s) = "column" Then column += 1
             Next

@@ -33,6 +33,7 @@ Namespace Wizard
             cboPalette.Items.AddRange([Enum].GetNames(GetType(ChartColorPalette)))
             cboPalette.SetBounds(12, 32, 160, 21)
             AddLabel("Back colour:", 64)
+            btnBackColor.Text = "Choose..."
             btnBackColor.SetBounds(12, 84, 160, 23)
             AddLabel("Title:", 118)
             txtTitle.SetBounds(12, 138, 160, 20)

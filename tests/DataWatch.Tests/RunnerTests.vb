@@ -87,7 +87,8 @@ Public Class RunnerTests
         Directory.CreateDirectory(target)
         WriteEmailsXml(Connection("odbc", CreateDatabase(),
             "<email ID=""file"" CSV=""yes""><sql>SELECT customer, amount FROM orders</sql><to type=""file"" /><pubPath>" & target & "</pubPath><pubFilename>sales</pubFilename>" &
-            "<graph ID=""g"" tableNumber=""1"" location=""top"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Line"" yAxisType=""Primary"" /></graph></email>"))
+            "<graph ID=""g"" tableNumber=""1"" location=""top"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Line"" yAxisType=""Primary"" /></graph>" &
+            "<graph ID=""off"" enabled=""no"" tableNumber=""1"" location=""top"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Line"" yAxisType=""Primary"" /></graph></email>"))
         RunConductor()
         Dim page As String = File.ReadAllText(Path.Combine(target, "sales.html"))
         Assert.Contains("<td>Ann</td>", page)
