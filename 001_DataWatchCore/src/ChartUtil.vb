@@ -65,7 +65,6 @@ Public Class ChartUtil
     ' shows its own rows), X labels from xAxisColumn, a series per entry {dataColumn, chartType,
     ' yAxisType}.
     Private Sub AddChart(ByVal charts As ArrayList, ByVal id As String, ByVal tableNumber As String, ByVal location As String, ByVal height As String, ByVal width As String, ByVal xAxisColumn As String, ByVal appearance As String, ByVal series As ArrayList, ByVal dataSet As DataSet, ByVal log As Log)
-        log.Add("Generating chart " & id)
         Try
             Dim table As DataTable = dataSet.Tables(CInt(tableNumber) - 1)
             Dim chart As New Chart

@@ -54,9 +54,20 @@ Public Class FileUtil
             Next
             Dim sFilename As String = fu.GetTempFilename(".csv")
             fu.WriteFile(sFilename, csv.ToString())
-            Log.Add("CSV file for table " & Tbl.TableName)
             Attachments.Add(New GadamiFile(sFilename))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Opens a file or an address with the desktop's program for it. Mono's Process.Start does not
+    ''' reach the desktop's opener (xdg-open), so there it is started directly.
+    ''' </summary>
+    Public Shared Sub OpenWithDesktop(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", Chr(34) & target & Chr(34))
+        Else
+            Process.Start(target)
+        End If
     End Sub
 
     ''' <summary>

@@ -39,6 +39,6 @@ Public Class About
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Opens the address in the default browser through the shell.
-        System.Diagnostics.Process.Start("http://www.telnero.com")
+        DataWatchCore.FileUtil.OpenWithDesktop("http://www.telnero.com")
     End Sub
 End Class

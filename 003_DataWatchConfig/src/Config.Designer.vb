@@ -73,6 +73,7 @@ Partial Class Config
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuiPrevXML As System.Windows.Forms.MenuItem
     Friend WithEvents mnuiPrevCSV As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuiValidate As System.Windows.Forms.MenuItem
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -106,6 +107,7 @@ Partial Class Config
         Me.mnuiDelete = New System.Windows.Forms.MenuItem
         Me.mitmTools = New System.Windows.Forms.MenuItem
         Me.mnuiOptions = New System.Windows.Forms.MenuItem
+        Me.mnuiValidate = New System.Windows.Forms.MenuItem
         Me.mnuiHelp = New System.Windows.Forms.MenuItem
         Me.mnuiRegister = New System.Windows.Forms.MenuItem
         Me.mnuiReadme = New System.Windows.Forms.MenuItem
@@ -263,13 +265,18 @@ Partial Class Config
         'mitmTools
         '
         Me.mitmTools.Index = 2
-        Me.mitmTools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuiOptions})
+        Me.mitmTools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuiOptions, Me.mnuiValidate})
         Me.mitmTools.Text = "Tools"
         '
         'mnuiOptions
         '
         Me.mnuiOptions.Index = 0
         Me.mnuiOptions.Text = "Options..."
+        '
+        'mnuiValidate
+        '
+        Me.mnuiValidate.Index = 1
+        Me.mnuiValidate.Text = "Validate emails.xml"
         '
         'mnuiHelp
         '

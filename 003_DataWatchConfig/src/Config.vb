@@ -1487,10 +1487,10 @@ Public Class Config
             Dim oLog As New Log
             Dim sExcelFilename As String
             Try
-                ' Process.Start opens whatever file name the call leaves in sExcelFilename, using
-                ' the application the shell associates with it.
+                ' OpenWithDesktop opens whatever file name the call leaves in sExcelFilename, using
+                ' the application the desktop associates with it.
                 OLEDBHelper.GenerateSpreadsheet(oDS, sExcelFilename, oLog)
-                Process.Start(sExcelFilename)
+                FileUtil.OpenWithDesktop(sExcelFilename)
             Catch ex As Exception
                 MsgBox("Error generating spreadsheet: " & ex.Message)
             End Try
@@ -1520,8 +1520,8 @@ Public Class Config
                 ' Every file collected in aZalmetraFiles is opened in turn.
                 FileUtil.GenerateCSV(oDS, oLog, aZalmetraFiles)
 
-                For Each oFile As ZalmetraFile In aZalmetraFiles
-                    Process.Start(oFile._FullFilename)
+                For Each oFile As GadamiFile In aZalmetraFiles
+                    FileUtil.OpenWithDesktop(oFile._FullFilename)
                 Next
 
             Catch ex As Exception
@@ -1552,7 +1552,7 @@ Public Class Config
             Dim sFilename As String
             Try
                 XMLUtil.GenerateXML(oDS, sFilename, oLog)
-                Process.Start(sFilename)
+                FileUtil.OpenWithDesktop(sFilename)
             Catch ex As Exception
                 MsgBox("Error generating XML: " & ex.Message)
             End Try
@@ -1608,7 +1608,7 @@ Public Class Config
                 ' The .html extension makes the shell open the file in the default browser.
                 sHTMLFilename = oFileUtil.GetTempFilename(".html")
                 oFileUtil.WriteFile(sHTMLFilename, sHTML)
-                Process.Start(sHTMLFilename)
+                FileUtil.OpenWithDesktop(sHTMLFilename)
             Catch ex As Exception
                 MsgBox("Error generating HTML: " & ex.Message)
             End Try
@@ -1688,7 +1688,7 @@ Public Class Config
         End With
     End Sub
 
-    Private Sub mnuiValidate_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuiValidate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuiValidate.Click
         moXML = New XMLUtil
         Try
             moXML.ValidateAgainstXSD("emails.xml", "emails.xsd")

@@ -650,7 +650,6 @@ Partial Class DataConn
         '
         'btnOK
         '
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnOK.Location = New System.Drawing.Point(296, 408)
         Me.btnOK.Name = "btnOK"

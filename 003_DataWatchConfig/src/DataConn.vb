@@ -238,8 +238,8 @@ Public Class DataConn
     End Sub
 
     ''' <summary>
-    ''' btnOK's DialogResult is OK, and the form takes that value before this Click handler
-    ''' runs. Setting DialogResult back to None on a failed check keeps the dialog open. The tab
+    ''' btnOK has no DialogResult of its own (Mono closes a modal form as soon as a button sets
+    ''' OK): a passed check sets OK, and a failed one leaves None, which keeps the dialog open. The tab
     ''' that is showing decides which type is saved; fields on the other tabs are ignored.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -260,6 +260,7 @@ Public Class DataConn
                 m_sConn = SerializeSQL()
                 m_sType = "sql"
                 m_sConnName = txtConnName.Text
+                Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
         ElseIf Me.TabControl1.SelectedTab Is Me.TabControl1.TabPages.Item(2) Then 'ODBC
             If Trim(txtConnNameODBC.Text) = "" Then
@@ -271,6 +272,7 @@ Public Class DataConn
                 m_sConn = SerializeODBC()
                 m_sType = "odbc"
                 m_sConnName = txtConnNameODBC.Text
+                Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
         Else ' OLE-DB
             If Trim(txtConnNameOLEDB.Text) = "" Then
@@ -289,6 +291,7 @@ Public Class DataConn
                 m_sConn = SerializeOLEDB()
                 m_sType = "oledb"
                 m_sConnName = txtConnNameOLEDB.Text
+                Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
         End If
 

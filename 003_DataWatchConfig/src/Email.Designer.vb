@@ -120,7 +120,6 @@ Partial Class Email
         '
         'btnOK
         '
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnOK.Location = New System.Drawing.Point(216, 472)
         Me.btnOK.Name = "btnOK"
@@ -743,7 +742,7 @@ Partial Class Email
         'cboToType
         '
         Me.cboToType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboToType.Items.AddRange(New Object() {"Email Addresses", "SQL", "Burst", "File"})
+        Me.cboToType.Items.AddRange(New Object() {"Email Addresses", "SQL", "Burst", "File", "FTP"})
         Me.cboToType.Location = New System.Drawing.Point(136, 40)
         Me.cboToType.Name = "cboToType"
         Me.cboToType.Size = New System.Drawing.Size(216, 21)

@@ -113,8 +113,8 @@ Public Class Email
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         Dim bError As Boolean = True
-        ' btnOK has DialogResult OK in the designer, so a click would close the form. Clearing it
-        ' first keeps the dialog open while any check fails.
+        ' btnOK sets DialogResult OK only when every check passes (the designer leaves it None:
+        ' Mono closes a modal form as soon as a button sets OK), so a failed check keeps the dialog open.
         Me.DialogResult = Windows.Forms.DialogResult.None
         'Check data
         If Trim(Me.txtEmailName.Text) = "" Then

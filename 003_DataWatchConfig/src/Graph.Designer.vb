@@ -451,7 +451,6 @@ Partial Class Graph
         '
         'btnOK
         '
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnOK.Location = New System.Drawing.Point(360, 384)
         Me.btnOK.Name = "btnOK"

@@ -32,8 +32,8 @@ Public Class Graph
 
     Friend m_bSeriesChanged As Boolean = False
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' btnOK carries DialogResult.OK from the designer, so the form would close on any click;
-        ' resetting to None keeps it open until every check below passes.
+        ' btnOK sets DialogResult OK only when every check below passes (the designer leaves it
+        ' None: Mono closes a modal form as soon as a button sets OK), so the form stays open until then.
         Me.DialogResult = Windows.Forms.DialogResult.None
         If Trim(txtGraphName.Text) = "" Then
             lblError.Text = "Chart name is required"
