@@ -57,9 +57,6 @@ Public Class XMLUtil
         Dim tr As New XmlTextReader(fs)
 
         'Create the validating reader and specify schema validation.
-        ' With no resolver, external references in the document are not fetched. It is set on the
-        ' text reader: on the validating reader it also drops the schemas added below.
-        tr.XmlResolver = Nothing
         mxmlReader = New XmlValidatingReader(tr)
         mxmlReader.ValidationType = ValidationType.Schema
         mxmlReader.Schemas.Add(xcol)

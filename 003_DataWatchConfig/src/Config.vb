@@ -1858,6 +1858,17 @@ Public Class Config
     Private Sub mnuiEditGraph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuiEditGraph.Click
         EditGraph()
     End Sub
+
+    Private Sub mnuiDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuiDelete.Click
+        Select Case m_nCurrentNodeType
+            Case NodeTypeConn
+                DelConn()
+            Case NodeTypeEmail
+                DelEmail()
+            Case NodeTypeGraph
+                DelGraph()
+        End Select
+    End Sub
 #End Region
 
 End Class

@@ -30,7 +30,7 @@ Public Class RunnerTests
             "<to type=""email"" split=""yes"">one@example.com;two@example.com</to><subject>" & s & "</subject><title>Orders</title><footer>End of report</footer>" &
             "<graph ID=""g"" enabled=""yes"" tableNumber=""1"" location=""bottom"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Column"" yAxisType=""Primary"" /></graph></email>"))
         Dim log As String = RunConductor()
-        Assert.True(MessageBoxes >= 1, "the evaluation message is shown")
+        Assert.Contains(Shown, Function(t) t.Contains("Thank you for evaluating"))
         Dim sent As List(Of String) = Mails(s)
         Assert.Equal(2, sent.Count)
         Dim mail As String = sent.Find(Function(m) m.Contains("To: one@example.com"))

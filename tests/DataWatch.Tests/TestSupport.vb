@@ -59,27 +59,69 @@ Module TestSupport
         Dim messages As New System.Text.StringBuilder
         Dim oConductor As New Conductor
         AddHandler oConductor.Progress, Sub(m) messages.AppendLine(m)
-        MessageBoxes = 0
-        Using closer As New Timer
-            AddHandler closer.Tick, AddressOf CloseModalForms
-            closer.Interval = 300
-            closer.Start()
-            oConductor.Run()
-        End Using
+        WithDialogs(AddressOf oConductor.Run)
         Return messages.ToString()
     End Function
 
-    Public MessageBoxes As Integer
+    ''' <summary>
+    ''' The answers to the dialogs that open next, in turn: each fills and presses a dialog as a
+    ''' user would. A dialog with no answer left gets its accept button. Shown keeps the text of
+    ''' every dialog answered.
+    ''' </summary>
+    Public Answers As New Queue(Of Action(Of Form))
+    Public Shown As New List(Of String)
 
     ''' <summary>
-    ''' Presses the default button of any modal form that is open, as a user answering it would.
+    ''' Does something that opens dialogs, answering them from Answers.
     ''' </summary>
-    Public Sub CloseModalForms(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In New ArrayList(Application.OpenForms)
-            If f.Modal Then
-                MessageBoxes += 1
-                If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
+    Public Sub WithDialogs(ByVal work As Action)
+        Shown.Clear()
+        Using answering As New Timer
+            AddHandler answering.Tick, AddressOf AnswerDialog
+            answering.Interval = 300
+            answering.Start()
+            work()
+        End Using
+        Answers.Clear()
+    End Sub
+
+    Private Sub AnswerDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Dim top As Form = Nothing
+        For Each f As Form In Application.OpenForms
+            If f.Modal AndAlso f.Visible Then top = f
+        Next
+        If top Is Nothing Then Return
+        Dim text As New System.Text.StringBuilder(top.Text)
+        For Each field As Reflection.FieldInfo In top.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If field.FieldType Is GetType(String) Then text.Append(" " & CStr(field.GetValue(top)))
+        Next
+        Shown.Add(text.ToString())
+        ' A timer does not tick again while its handler runs: this one answers the dialogs that
+        ' the answer opens.
+        Using nested As New Timer
+            AddHandler nested.Tick, AddressOf AnswerDialog
+            nested.Interval = 300
+            nested.Start()
+            If Answers.Count > 0 Then
+                Answers.Dequeue()(top)
+            ElseIf top.AcceptButton IsNot Nothing Then
+                top.AcceptButton.PerformClick()
+            Else
+                top.Close()
             End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the button that shows this text.
+    ''' </summary>
+    Public Sub Press(ByVal parent As Control, ByVal text As String)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then
+                CType(c, Button).PerformClick()
+                Return
+            End If
+            Press(c, text)
         Next
     End Sub
 
