@@ -424,13 +424,13 @@ Public Class Conductor
 					Try : tp.Other = Trim(emailNode.SelectSingleNode("tableOther").InnerText) : Catch : End Try
 					Try : tp.TableTitles = Trim(emailNode.SelectSingleNode("tableTitles").InnerText) : Catch : End Try
 
-					Dim pubFilename As String
-					Dim pubImagesPath As String
-					Dim pubPath As String
-					Dim pubServer As String
-					Dim pubPort As String
-					Dim pubUsername As String
-					Dim pubPassword As String
+					Dim pubFilename As String = ""
+					Dim pubImagesPath As String = ""
+					Dim pubPath As String = ""
+					Dim pubServer As String = ""
+					Dim pubPort As String = ""
+					Dim pubUsername As String = ""
+					Dim pubPassword As String = ""
 
 					Try : pubFilename = Trim(emailNode.SelectSingleNode("pubFilename").InnerText) : Catch : End Try
 					Try : pubImagesPath = Trim(emailNode.SelectSingleNode("pubImagesPath").InnerText) : Catch : End Try

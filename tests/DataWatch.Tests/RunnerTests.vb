@@ -102,7 +102,10 @@ Public Class RunnerTests
     Public Sub FtpTaskUploadsPageImagesAndAttachments()
         Dim folder As String = "up" & Guid.NewGuid().ToString("N")
         Directory.CreateDirectory(Path.Combine(FtpDir, folder))
+        Dim earlier As String = Path.Combine(TestDir, "pub" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(earlier)
         WriteEmailsXml(Connection("odbc", CreateDatabase(),
+            "<email ID=""file""><sql>SELECT 1</sql><to type=""file"" /><pubPath>" & earlier & "</pubPath><pubFilename>earlier</pubFilename></email>" &
             "<email ID=""ftp"" XML=""yes""><sql>SELECT customer, amount FROM orders</sql><to type=""ftp"" /><pubServer>127.0.0.1</pubServer><pubPort>2121</pubPort><pubPath>" & folder & "</pubPath>" &
             "<graph ID=""g"" tableNumber=""1"" location=""right"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Pie"" yAxisType=""Primary"" /></graph></email>"))
         Dim log As String = RunConductor()
@@ -110,6 +113,7 @@ Public Class RunnerTests
         Dim uploaded As String = Path.Combine(FtpDir, folder)
         Dim pages As String() = Directory.GetFiles(uploaded, "*.html")
         Assert.Single(pages)
+        Assert.DoesNotContain("earlier", pages(0))
         Assert.Contains("<td>Bob</td>", File.ReadAllText(pages(0)))
         Assert.Single(Directory.GetFiles(uploaded, "*.xml"))
         Assert.Single(Directory.GetFiles(Path.Combine(uploaded, "images"), "*.png"))
