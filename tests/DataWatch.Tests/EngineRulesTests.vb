@@ -26,10 +26,12 @@ Public Class EngineRulesTests
     <Fact>
     Public Sub RunMarkerHoldsATaskForItsInterval()
         Assert.True(Conductor.IsReadyToRun("never run", 1, "d"))
-        SaveSetting("Gadami", "Activity", "marker", CStr(DateAdd(DateInterval.Minute, -30, Now)))
-        Assert.False(Conductor.IsReadyToRun("marker", 1, "h"))
-        Assert.True(Conductor.IsReadyToRun("marker", 30, "n"))
-        Assert.False(Conductor.IsReadyToRun("marker", 1, "m"))
+        SaveSetting("Gadami", "Activity", "marker", CStr(DateAdd(DateInterval.Minute, -5, Now)))
+        Assert.False(Conductor.IsReadyToRun("marker", 30, "n"))
+        Assert.True(Conductor.IsReadyToRun("marker", 3, "n"))
+        Assert.False(Conductor.IsReadyToRun("marker", 2, "d"))
+        SaveSetting("Gadami", "Activity", "marker", CStr(DateAdd(DateInterval.Hour, -3, Now)))
+        Assert.True(Conductor.IsReadyToRun("marker", 2, "h"))
     End Sub
 
     <Fact>

@@ -126,7 +126,7 @@ Public Class RunnerTests
         WriteEmailsXml(Connection("odbc", db,
             "<email ID=""off"" enabled=""no""><sql>SELECT 1</sql><to>x@example.com</to><subject>" & s & "</subject></email>" &
             "<email ID=""cond""><conditionSql>SELECT * FROM orders WHERE amount &gt; 100</conditionSql><sql>SELECT 1</sql><to>x@example.com</to><subject>" & s & "</subject></email>" &
-            "<email ID=""freq" & s & """><sql>SELECT customer FROM orders</sql><to>x@example.com</to><subject>" & s & "</subject><frequency type=""h"">1</frequency></email>") &
+            "<email ID=""freq" & s & """><sql>SELECT customer FROM orders</sql><to>x@example.com</to><subject>" & s & "</subject><frequency type=""d"">2</frequency></email>") &
             Connection("xyz", db, "<email ID=""unknown""><sql>SELECT 1</sql><to>x@example.com</to><subject>" & s & "</subject></email>"))
         Dim first As String = RunConductor()
         Assert.Contains("Disabled", first)
