@@ -759,12 +759,14 @@ Public Class Conductor
 										nEmailInstanceCount += 1
 										bIsLimitExceeded = IsLimitExceeded(nEmailInstanceCount)
 
-										moLog.Add("Sending email" & IIf(bBurstByTo, " - burst " & CStr(nBurstLoop) & " of " & CStr(nBurstCount), ""))
-										Try
-											Emailer.SendHTMLViaSMTP(ConnectionsSmtpServer, ConnectionsEmailsFrom, LineTo, LineSub, HTML, moLog, 0, Attachments, Charts)
-										Catch exx As Exception
-											moLog.Add("Error sending email: " & exx.Message)
-										End Try
+										If Not bIsLimitExceeded Then
+											moLog.Add("Sending email" & IIf(bBurstByTo, " - burst " & CStr(nBurstLoop) & " of " & CStr(nBurstCount), ""))
+											Try
+												Emailer.SendHTMLViaSMTP(ConnectionsSmtpServer, ConnectionsEmailsFrom, LineTo, LineSub, HTML, moLog, 0, Attachments, Charts)
+											Catch exx As Exception
+												moLog.Add("Error sending email: " & exx.Message)
+											End Try
+										End If
 									End If
 
 									' Send and publish errors are caught above, so the marker is

@@ -16,7 +16,7 @@ Public Class Email
     ''' normal).
     ''' </summary>
     Public Sub SendHTMLViaSMTP(ByVal Server As String, ByVal From As String, ByVal SendTo As String, ByVal Subject As String, ByVal HTML As String, ByVal Log As Log, ByVal Priority As Integer, ByVal Attachments As ArrayList, ByVal Charts As ArrayList)
-        Using Message As New MailMessage(From, SendTo)
+        Using Message As New MailMessage(From, Replace(SendTo, ";", ","))
             Message.Subject = Subject
             Message.Priority = CType(Priority, MailPriority)
             Dim Body As String = HTML
@@ -25,7 +25,7 @@ Public Class Email
                 For Each Chart As GadamiChart In Charts
                     If InStr(Body, """" & Chart._Filename & """") > 0 Then
                         Body = Body.Replace("""" & Chart._Filename & """", """cid:" & Chart._Filename & """")
-                        Dim Image As New LinkedResource(Chart._FullFilename, If(LCase(Right(Chart._Filename, 4)) = ".jpg", "image/jpeg", "image/png"))
+                        Dim Image As New LinkedResource(Chart._FullFilename, CStr(IIf(LCase(Right(Chart._Filename, 4)) = ".jpg", "image/jpeg", "image/png")))
                         Image.ContentId = Chart._Filename
                         Images.Add(Image)
                     End If

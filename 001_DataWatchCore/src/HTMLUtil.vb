@@ -163,7 +163,7 @@ Public Class HTMLUtil
             For I2 = 1 To Tbl.Columns.Count
                 If Tbl.Columns(I2 - 1).ColumnMapping <> MappingType.Hidden Then
                     If GridCols(I2 - 1).IsNumeric Then
-                        If Total Then
+                        If Total Or Average Then
                             Try
                                 ' Late-bound add into a Decimal. If a value cannot be added, such
                                 ' as DBNull, the column stops counting as numeric. From then on

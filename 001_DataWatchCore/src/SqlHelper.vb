@@ -11,6 +11,7 @@ Public Class SqlHelper
             cmd.CommandType = commandType
             Dim ds As New DataSet
             Dim da As New SqlDataAdapter(cmd)
+            da.AcceptChangesDuringFill = False
             da.Fill(ds)
             Return ds
         End Using

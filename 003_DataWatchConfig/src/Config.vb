@@ -1293,7 +1293,7 @@ Public Class Config
             ' The tree is not rebuilt here. Only the selected node is removed, so that node must
             ' be the data task being deleted. The context menu and the selection handlers make
             ' sure of that.
-            TreeView1.Nodes.Remove(TreeView1.SelectedNode)
+            TreeView1.SelectedNode.Remove()
             RecalcButtons(True)
         End If
     End Sub
@@ -1316,7 +1316,7 @@ Public Class Config
 
             ' The chart row is deleted and only its node is removed from the tree.
             m_oCurrentGraphNode.Delete()
-            TreeView1.Nodes.Remove(TreeView1.SelectedNode)
+            TreeView1.SelectedNode.Remove()
             RecalcButtons(True)
         End If
     End Sub

@@ -43,9 +43,7 @@ Public Class EngineRulesTests
         Dim log As String = RunConductor()
         Assert.Contains("Burst not supported for XML", log)
         Assert.Empty(Mails(s))
-        ' Mono's Err.Raise fails on the error number 94800 with a FormatException of its own, so only
-        ' the logged failure is checked, not its text.
-        Assert.Contains("Error FTP'ing files: ", log)
+        Assert.Contains("Error FTP'ing files: Could not login to FTP server", log)
     End Sub
 
     <Fact>

@@ -54,7 +54,7 @@ Public Class RunnerTests
     Public Sub BurstSendsEachAddressOnlyItsRows()
         Dim s As String = Subject()
         WriteEmailsXml(Connection("odbc", CreateDatabase(),
-            "<email ID=""burst"" total=""yes"" average=""yes""><sql>SELECT customer, email, amount FROM orders</sql><to type=""burst"">email</to>" &
+            "<email ID=""burst"" total=""no"" average=""yes""><sql>SELECT customer, email, amount FROM orders</sql><to type=""burst"">email</to>" &
             "<subject>" & s & "</subject><title>Orders of [customer]</title></email>"))
         RunConductor()
         Dim sent As List(Of String) = Mails(s)
@@ -62,7 +62,7 @@ Public Class RunnerTests
         Dim ann As String = sent.Find(Function(m) m.Contains("To: ann@example.com"))
         Assert.Contains("<h3>Orders of Ann</h3>", ann)
         Assert.DoesNotContain("Bob", ann)
-        Assert.Contains("<td align=""right"">40</td>", ann)
+        Assert.DoesNotContain("<td>Total:</td>", ann)
         Assert.Contains("<td align=""right"">20</td>", ann)
         Dim bob As String = sent.Find(Function(m) m.Contains("To: bob@example.com"))
         Assert.Contains("<h3>Orders of Bob</h3>", bob)
@@ -70,15 +70,21 @@ Public Class RunnerTests
     End Sub
 
     <Fact>
-    Public Sub ToBySqlMailsTheQueriedAddresses()
+    Public Sub ToBySqlMailsTheQueriedAddressesSplitOrTogether()
         Dim s As String = Subject()
+        Dim together As String = Subject()
         WriteEmailsXml(Connection("odbc", CreateDatabase(),
-            "<email ID=""bysql""><sql>SELECT customer FROM orders</sql><to type=""sql"" split=""yes"">SELECT DISTINCT email FROM orders ORDER BY email</to><subject>" & s & "</subject></email>"))
+            "<email ID=""bysql""><sql>SELECT customer FROM orders</sql><to type=""sql"" split=""yes"">SELECT DISTINCT email FROM orders ORDER BY email</to><subject>" & s & "</subject></email>" &
+            "<email ID=""together""><sql>SELECT customer FROM orders</sql><to type=""sql"" split=""no"">SELECT DISTINCT email FROM orders ORDER BY email</to><subject>" & together & "</subject></email>" &
+            "<email ID=""list""><sql>SELECT customer FROM orders</sql><to split=""no"">ann@example.com;bob@example.com</to><subject>" & together & "</subject></email>"))
         RunConductor()
         Dim sent As List(Of String) = Mails(s)
         Assert.Equal(2, sent.Count)
-        Assert.Contains(sent, Function(m) m.Contains("To: ann@example.com"))
-        Assert.Contains(sent, Function(m) m.Contains("To: bob@example.com"))
+        Assert.Contains(sent, Function(m) m.Contains("To: ann@example.com" & vbLf))
+        Assert.Contains(sent, Function(m) m.Contains("To: bob@example.com" & vbLf))
+        sent = Mails(together)
+        Assert.Equal(2, sent.Count)
+        Assert.All(sent, Sub(m) Assert.Contains("To: ann@example.com, bob@example.com", m))
     End Sub
 
     <Fact>
@@ -139,17 +145,21 @@ Public Class RunnerTests
     End Sub
 
     <Fact>
-    Public Sub EvaluationCopyRefusesTheEleventhAddress()
-        Dim s As String = Subject()
+    Public Sub EvaluationCopyRefusesTheEleventhMail()
         Dim addresses As New List(Of String)
-        For i As Integer = 1 To 11
+        For i As Integer = 1 To 10
             addresses.Add("user" & i & "@example.com")
         Next
-        WriteEmailsXml(Connection("odbc", CreateDatabase(),
-            "<email ID=""many""><sql>SELECT customer FROM orders</sql><to>" & String.Join(";", addresses) & "</to><subject>" & s & "</subject></email>"))
-        Dim log As String = RunConductor()
-        Assert.Contains("Exceeded email limit of 10.  Please register to send more emails.", log)
-        Assert.Equal(10, Mails(s).Count)
+        ' The 11th mail goes to an 11th split address, or is the one mail of a later task with split off.
+        For Each splitOff As Boolean In New Boolean() {False, True}
+            Dim s As String = Subject()
+            Dim tasks As String = "<email ID=""many""><sql>SELECT 1</sql><to>" & String.Join(";", addresses) & IIf(splitOff, "", ";user11@example.com") & "</to><subject>" & s & "</subject></email>"
+            If splitOff Then tasks &= "<email ID=""after""><sql>SELECT 1</sql><to split=""no"">ann@example.com;bob@example.com</to><subject>" & s & "</subject></email>"
+            WriteEmailsXml(Connection("odbc", CreateDatabase(), tasks))
+            Dim log As String = RunConductor()
+            Assert.Contains("Exceeded email limit of 10.  Please register to send more emails.", log)
+            Assert.Equal(10, Mails(s).Count)
+        Next
     End Sub
 
     <Fact>
