@@ -38,7 +38,7 @@ Public Class About
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        ' Opens the address in the default browser through the shell.
+        ' Opens the address in the default browser through the desktop's opener.
         DataWatchCore.FileUtil.OpenWithDesktop("http://www.telnero.com")
     End Sub
 End Class

@@ -93,9 +93,9 @@ Namespace WinControl
     End Class
 
     ''' <summary>
-    ''' Draws its series on the screen or into an image: a pie for the first pie or doughnut series,
-    ''' otherwise columns, lines, areas or points over one category axis, coloured by the palette.
-    ''' Bar and stacked types are drawn as plain columns.
+    ''' Draws its series plainly on the screen or into an image: a pie for the first pie or doughnut
+    ''' series, otherwise columns, lines, areas or points over one category axis and one Y scale.
+    ''' Bar and stacked types are drawn as columns; 3D, borders and shadows are kept, not drawn.
     ''' </summary>
     Public Class Chart
         Inherits Control
@@ -143,24 +143,10 @@ Namespace WinControl
             End Using
         End Sub
 
-        Friend Function PaletteColor(ByVal index As Integer) As Color
-            Dim colors() As Color
-            Select Case Palette
-                Case ChartColorPalette.None : colors = New Color() {Color.SteelBlue}
-                Case ChartColorPalette.Bright : colors = New Color() {Color.Green, Color.Blue, Color.Purple, Color.Lime, Color.Fuchsia, Color.Teal, Color.Yellow, Color.Gray, Color.Aqua, Color.Navy, Color.Maroon, Color.Red}
-                Case ChartColorPalette.Grayscale : colors = New Color() {Color.FromArgb(200, 200, 200), Color.FromArgb(96, 96, 96), Color.FromArgb(160, 160, 160), Color.FromArgb(64, 64, 64), Color.FromArgb(128, 128, 128), Color.FromArgb(32, 32, 32)}
-                Case ChartColorPalette.Excel : colors = New Color() {Color.FromArgb(153, 153, 255), Color.FromArgb(153, 51, 102), Color.FromArgb(255, 255, 204), Color.FromArgb(204, 255, 255), Color.FromArgb(102, 0, 102), Color.FromArgb(255, 128, 128), Color.FromArgb(0, 102, 204), Color.FromArgb(204, 204, 255)}
-                Case ChartColorPalette.Light : colors = New Color() {Color.Lavender, Color.PeachPuff, Color.LemonChiffon, Color.MistyRose, Color.Honeydew, Color.AliceBlue, Color.AntiqueWhite, Color.LightCyan}
-                Case ChartColorPalette.Pastel : colors = New Color() {Color.SkyBlue, Color.LimeGreen, Color.MediumOrchid, Color.LightCoral, Color.SteelBlue, Color.YellowGreen, Color.Turquoise, Color.HotPink, Color.Khaki, Color.Tan}
-                Case ChartColorPalette.EarthTones : colors = New Color() {Color.FromArgb(255, 128, 0), Color.DarkGoldenrod, Color.FromArgb(192, 64, 0), Color.OliveDrab, Color.Peru, Color.ForestGreen, Color.Chocolate, Color.Olive, Color.SandyBrown, Color.SaddleBrown}
-                Case ChartColorPalette.SemiTransparent : colors = New Color() {Color.FromArgb(150, 255, 0, 0), Color.FromArgb(150, 0, 128, 0), Color.FromArgb(150, 0, 0, 255), Color.FromArgb(150, 255, 255, 0), Color.FromArgb(150, 255, 0, 255), Color.FromArgb(150, 0, 255, 255)}
-                Case ChartColorPalette.Berry : colors = New Color() {Color.BlueViolet, Color.MediumOrchid, Color.RoyalBlue, Color.MediumVioletRed, Color.Blue, Color.Orchid, Color.MediumSlateBlue, Color.Purple}
-                Case ChartColorPalette.Chocolate : colors = New Color() {Color.Sienna, Color.Chocolate, Color.DarkRed, Color.Peru, Color.Brown, Color.SandyBrown, Color.SaddleBrown, Color.Firebrick}
-                Case ChartColorPalette.Fire : colors = New Color() {Color.Gold, Color.Red, Color.DeepPink, Color.Crimson, Color.DarkOrange, Color.Magenta, Color.Yellow, Color.OrangeRed}
-                Case ChartColorPalette.SeaGreen : colors = New Color() {Color.SeaGreen, Color.MediumAquamarine, Color.SteelBlue, Color.DarkCyan, Color.CadetBlue, Color.MediumSeaGreen, Color.MediumTurquoise, Color.LightSteelBlue}
-                Case Else : colors = New Color() {Color.FromArgb(65, 140, 240), Color.FromArgb(252, 180, 65), Color.FromArgb(224, 64, 10), Color.FromArgb(5, 100, 146), Color.FromArgb(191, 191, 191), Color.FromArgb(26, 59, 105), Color.FromArgb(255, 227, 130), Color.FromArgb(18, 156, 221)}
-            End Select
-            Return colors(index Mod colors.Length)
+        ' The palette picks where the fixed colour list starts.
+        Private Function PaletteColor(ByVal index As Integer) As Color
+            Dim colors() As Color = {Color.SteelBlue, Color.Orange, Color.SeaGreen, Color.Firebrick, Color.MediumPurple, Color.Goldenrod, Color.Teal}
+            Return colors((index + CInt(Palette)) Mod colors.Length)
         End Function
 
         Private Function Kind(ByVal s As WinControl.Series) As String
@@ -173,242 +159,124 @@ Namespace WinControl
             End Select
         End Function
 
-        ' A point's label on the X axis: its axis label, else its X value, else its position.
-        Private Function Label(ByVal s As WinControl.Series, ByVal index As Integer) As String
-            If index >= s.Points.Count Then Return ""
-            If s.Points(index).AxisLabel <> "" Then Return s.Points(index).AxisLabel
-            If s.Points(index).XValue = 0 Then Return CStr(index + 1)
-            Return s.Points(index).XValue.ToString
-        End Function
-
         Private Sub Draw(ByVal g As Graphics, ByVal width As Integer, ByVal height As Integer)
             g.SmoothingMode = SmoothingMode.AntiAlias
             g.Clear(BackColor)
             Dim area As New Rectangle(8, 8, width - 16, height - 16)
-            Dim b3D As Boolean = ChartAreas.Count > 0 AndAlso ChartAreas(0).Area3DStyle.Enable3D
-            Dim centered As New StringFormat With {.Alignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoWrap, .Trimming = StringTrimming.EllipsisCharacter}
-
-            Using textBrush As New SolidBrush(ForeColor), titleFont As New Font(Font.FontFamily, Font.Size + 3, FontStyle.Bold)
+            Using textBrush As New SolidBrush(ForeColor)
                 For Each t As Title In Titles
-                    Dim h As Integer = CInt(g.MeasureString(t.Text, titleFont, area.Width).Height)
-                    g.DrawString(t.Text, titleFont, textBrush, New RectangleF(area.X, area.Y, area.Width, h), centered)
-                    area.Y += h + 4
-                    area.Height -= h + 4
+                    g.DrawString(t.Text, Font, textBrush, area.X, area.Y)
+                    area.Y += Font.Height + 4
+                    area.Height -= Font.Height + 4
                 Next
 
                 ' A pie shows the first pie or doughnut series alone; the legend then names its points.
-                Dim pie As WinControl.Series = Nothing
-                For Each s As WinControl.Series In Series
-                    If pie Is Nothing AndAlso Kind(s) = "pie" Then pie = s
-                Next
+                Dim pie As WinControl.Series = Series.Find(Function(s) Kind(s) = "pie")
                 Dim names As New List(Of String)
                 If pie Is Nothing Then
                     For Each s As WinControl.Series In Series
                         names.Add(s.Name)
                     Next
                 Else
-                    For i As Integer = 0 To pie.Points.Count - 1
-                        names.Add(Label(pie, i))
+                    For Each p As DataPoint In pie.Points
+                        names.Add(p.AxisLabel)
                     Next
                 End If
-
                 If Legends.Count > 0 AndAlso Legends(0).Enabled AndAlso names.Count > 0 Then
-                    Dim legendWidth As Integer = 0
-                    For Each n As String In names
-                        legendWidth = Math.Max(legendWidth, CInt(g.MeasureString(n, Font).Width) + 20)
-                    Next
-                    legendWidth = Math.Min(legendWidth, area.Width \ 3)
-                    Dim y As Integer = area.Y + Math.Max(0, (area.Height - names.Count * (Font.Height + 2)) \ 2)
+                    Dim x As Integer = area.Right - area.Width \ 4
                     For i As Integer = 0 To names.Count - 1
                         Using br As New SolidBrush(PaletteColor(i))
-                            g.FillRectangle(br, area.Right - legendWidth, y + 2, 10, 10)
+                            g.FillRectangle(br, x, area.Y + i * (Font.Height + 2) + 2, 10, 10)
                         End Using
-                        g.DrawString(names(i), Font, textBrush, New RectangleF(area.Right - legendWidth + 14, y, legendWidth - 14, Font.Height + 2), New StringFormat(StringFormatFlags.NoWrap) With {.Trimming = StringTrimming.EllipsisCharacter})
-                        y += Font.Height + 2
+                        g.DrawString(names(i), Font, textBrush, x + 14, area.Y + i * (Font.Height + 2))
                     Next
-                    area.Width -= legendWidth + 8
+                    area.Width -= area.Width \ 4 + 8
                 End If
 
                 If pie Is Nothing Then
-                    DrawAxes(g, area, b3D, textBrush, centered)
+                    DrawAxes(g, area, textBrush)
                 Else
-                    DrawPie(g, pie, area, b3D)
+                    DrawPie(g, pie, area)
                 End If
             End Using
         End Sub
 
-        Private Sub DrawPie(ByVal g As Graphics, ByVal pie As WinControl.Series, ByVal area As Rectangle, ByVal b3D As Boolean)
+        Private Sub DrawPie(ByVal g As Graphics, ByVal pie As WinControl.Series, ByVal area As Rectangle)
             Dim total As Double = 0
             For Each p As DataPoint In pie.Points
                 If p.YValues(0) > 0 Then total += p.YValues(0)
             Next
             Dim size As Integer = Math.Min(area.Width, area.Height) - 8
             If size < 10 OrElse total = 0 Then Return
-            Dim r As New Rectangle(area.X + (area.Width - size) \ 2, area.Y + (area.Height - size) \ 2, size, size)
-            Dim depth As Integer = 0
-            If b3D Then
-                ' Tilted: a flatter ellipse over darker layers.
-                depth = size \ 12
-                r.Height = size * 6 \ 10
-                r.Y += (size - r.Height - depth) \ 2
-            End If
-            If pie.ShadowOffset > 0 Then
-                Using br As New SolidBrush(Color.FromArgb(80, 0, 0, 0))
-                    g.FillEllipse(br, r.X + pie.ShadowOffset, r.Y + depth + pie.ShadowOffset, r.Width, r.Height)
-                End Using
-            End If
-            For d As Integer = depth To 0 Step -1
-                Dim start As Single = -90
-                For i As Integer = 0 To pie.Points.Count - 1
-                    Dim v As Double = pie.Points(i).YValues(0)
-                    If v > 0 Then
-                        Dim sweep As Single = CSng(v / total * 360)
-                        Using br As New SolidBrush(IIf(d > 0, ControlPaint.Dark(PaletteColor(i)), PaletteColor(i)))
-                            g.FillPie(br, r.X, r.Y + d, r.Width, r.Height, start, sweep)
-                        End Using
-                        If d = 0 AndAlso Not pie.BorderColor.IsEmpty Then
-                            Using pen As New Pen(pie.BorderColor)
-                                g.DrawPie(pen, r.X, r.Y, r.Width, r.Height, start, sweep)
-                            End Using
-                        End If
-                        start += sweep
-                    End If
-                Next
+            Dim start As Single = -90
+            For i As Integer = 0 To pie.Points.Count - 1
+                If pie.Points(i).YValues(0) > 0 Then
+                    Dim sweep As Single = CSng(pie.Points(i).YValues(0) / total * 360)
+                    Using br As New SolidBrush(PaletteColor(i))
+                        g.FillPie(br, area.X + (area.Width - size) \ 2, area.Y + (area.Height - size) \ 2, size, size, start, sweep)
+                    End Using
+                    start += sweep
+                End If
             Next
-            If LCase(pie.ChartType) = "doughnut" Then
-                Using br As New SolidBrush(BackColor)
-                    g.FillEllipse(br, r.X + r.Width \ 4, r.Y + r.Height \ 4, r.Width \ 2, r.Height \ 2)
-                End Using
-            End If
         End Sub
 
-        Private Function NiceStep(ByVal raw As Double) As Double
-            Dim magnitude As Double = Math.Pow(10, Math.Floor(Math.Log10(raw)))
-            Dim f As Double = raw / magnitude
-            If f <= 1 Then Return magnitude
-            If f <= 2 Then Return 2 * magnitude
-            If f <= 5 Then Return 5 * magnitude
-            Return 10 * magnitude
-        End Function
-
-        Private Function YPos(ByVal v As Double, ByVal min As Double, ByVal max As Double, ByVal plot As Rectangle) As Single
-            Return CSng(plot.Bottom - (v - min) / (max - min) * plot.Height)
-        End Function
-
-        Private Sub DrawAxes(ByVal g As Graphics, ByVal area As Rectangle, ByVal b3D As Boolean, ByVal textBrush As Brush, ByVal centered As StringFormat)
-            ' Each Y axis (primary left, secondary right) spans 0 and the values of its series.
-            Dim min(1), max(1), stepSize(1) As Double
-            Dim used(1) As Boolean
-            Dim count As Integer = 0
+        ' All series share one Y scale from the lowest value (or 0) to the highest (or 0); each point
+        ' has a slot on the X axis, and the columns of a slot stand side by side.
+        Private Sub DrawAxes(ByVal g As Graphics, ByVal area As Rectangle, ByVal textBrush As Brush)
+            Dim min, max As Double
             Dim labels As WinControl.Series = Nothing
             For Each s As WinControl.Series In Series
-                Dim a As Integer = CInt(s.YAxisType)
-                used(a) = True
-                If s.Points.Count > count Then count = s.Points.Count : labels = s
+                If labels Is Nothing OrElse s.Points.Count > labels.Points.Count Then labels = s
                 For Each p As DataPoint In s.Points
-                    min(a) = Math.Min(min(a), p.YValues(0))
-                    max(a) = Math.Max(max(a), p.YValues(0))
+                    min = Math.Min(min, p.YValues(0))
+                    max = Math.Max(max, p.YValues(0))
                 Next
             Next
-            Dim labelWidth(1) As Integer
-            For a As Integer = 0 To 1
-                If max(a) = min(a) Then max(a) = min(a) + 1
-                stepSize(a) = NiceStep((max(a) - min(a)) / 5)
-                min(a) = Math.Floor(min(a) / stepSize(a)) * stepSize(a)
-                max(a) = Math.Ceiling(max(a) / stepSize(a)) * stepSize(a)
-                labelWidth(a) = CInt(Math.Max(g.MeasureString(min(a).ToString("#,##0.##"), Font).Width, g.MeasureString(max(a).ToString("#,##0.##"), Font).Width)) + 6
-            Next
-            If Not used(1) Then labelWidth(1) = 0
-
-            Dim depth As Integer = 0
-            If b3D Then depth = Math.Min(12, area.Width \ 25)
-            Dim plot As New Rectangle(area.X + labelWidth(0), area.Y + 4 + depth, area.Width - labelWidth(0) - labelWidth(1) - depth, area.Height - Font.Height - 10 - depth)
+            If max = min Then max = min + 1
+            Dim labelWidth As Integer = CInt(Math.Max(g.MeasureString(min.ToString("#,##0.##"), Font).Width, g.MeasureString(max.ToString("#,##0.##"), Font).Width)) + 6
+            Dim plot As New Rectangle(area.X + labelWidth, area.Y + 4, area.Width - labelWidth, area.Height - Font.Height - 10)
             If plot.Width < 10 OrElse plot.Height < 10 Then Return
-
-            Using gridPen As New Pen(Color.FromArgb(200, 200, 200))
-                If depth > 0 Then
-                    g.DrawRectangle(gridPen, plot.X + depth, plot.Y - depth, plot.Width, plot.Height)
-                    g.DrawLine(gridPen, plot.X, plot.Bottom, plot.X + depth, plot.Bottom - depth)
-                End If
-                For a As Integer = 0 To 1
-                    If used(a) Then
-                        Dim v As Double = min(a)
-                        Do While v <= max(a) + stepSize(a) / 2
-                            Dim y As Single = YPos(v, min(a), max(a), plot)
-                            If a = 0 Then
-                                g.DrawLine(gridPen, plot.X, y, plot.X + depth, y - depth)
-                                g.DrawLine(gridPen, plot.X + depth, y - depth, plot.Right + depth, y - depth)
-                                g.DrawString(v.ToString("#,##0.##"), Font, textBrush, New RectangleF(area.X, y - Font.Height / 2, labelWidth(0) - 3, Font.Height), New StringFormat With {.Alignment = StringAlignment.Far})
-                            Else
-                                g.DrawString(v.ToString("#,##0.##"), Font, textBrush, plot.Right + depth + 3, y - Font.Height / 2)
-                            End If
-                            v += stepSize(a)
-                        Loop
-                    End If
-                Next
-            End Using
+            g.DrawString(max.ToString("#,##0.##"), Font, textBrush, area.X, plot.Y - Font.Height \ 2)
+            g.DrawString(min.ToString("#,##0.##"), Font, textBrush, area.X, plot.Bottom - Font.Height \ 2)
             g.DrawLine(Pens.Black, plot.X, plot.Y, plot.X, plot.Bottom)
             g.DrawLine(Pens.Black, plot.X, plot.Bottom, plot.Right, plot.Bottom)
-            If used(1) Then g.DrawLine(Pens.Black, plot.Right + depth, plot.Y - depth, plot.Right + depth, plot.Bottom - depth)
-            If count = 0 Then Return
+            If labels Is Nothing OrElse labels.Points.Count = 0 Then Return
 
-            ' One slot per point; labels are thinned out where they would overlap.
-            Dim slot As Single = CSng(plot.Width / count)
-            Dim widest As Single = 0
-            For i As Integer = 0 To count - 1
-                widest = Math.Max(widest, g.MeasureString(Label(labels, i), Font).Width)
+            Dim slot As Single = CSng(plot.Width / labels.Points.Count)
+            For i As Integer = 0 To labels.Points.Count - 1
+                g.DrawString(labels.Points(i).AxisLabel, Font, textBrush, New RectangleF(plot.X + i * slot, plot.Bottom + 3, slot, Font.Height + 2), New StringFormat With {.Alignment = StringAlignment.Center})
             Next
-            Dim every As Integer = 1 + CInt(Math.Floor(widest / slot))
-            For i As Integer = 0 To count - 1 Step every
-                g.DrawString(Label(labels, i), Font, textBrush, New RectangleF(plot.X + (i + 0.5F) * slot - slot * every / 2, plot.Bottom + 3, slot * every, Font.Height + 2), centered)
-            Next
-
-            Dim columns As Integer = 0
-            For Each s As WinControl.Series In Series
-                If Kind(s) = "column" Then columns += 1
-            Next
+            Dim columns As Integer = Series.FindAll(Function(s) Kind(s) = "column").Count
             Dim column As Integer = 0
+            Dim baseY As Single = CSng(plot.Bottom - (0 - min) / (max - min) * plot.Height)
             For i As Integer = 0 To Series.Count - 1
                 Dim s As WinControl.Series = Series(i)
-                Dim a As Integer = CInt(s.YAxisType)
-                If s.ShadowOffset > 0 Then DrawSeries(g, s, Color.FromArgb(80, 0, 0, 0), Color.Empty, s.ShadowOffset, s.ShadowOffset, plot, min(a), max(a), slot, column, columns)
-                For d As Integer = depth To 1 Step -1
-                    DrawSeries(g, s, ControlPaint.Dark(PaletteColor(i)), Color.Empty, d, -d, plot, min(a), max(a), slot, column, columns)
+                Dim pts As New List(Of PointF)
+                For j As Integer = 0 To s.Points.Count - 1
+                    pts.Add(New PointF(plot.X + (j + 0.5F) * slot, CSng(plot.Bottom - (s.Points(j).YValues(0) - min) / (max - min) * plot.Height)))
                 Next
-                DrawSeries(g, s, PaletteColor(i), s.BorderColor, 0, 0, plot, min(a), max(a), slot, column, columns)
-                If Kind(s) = "column" Then column += 1
+                If pts.Count = 0 Then Continue For
+                Using br As New SolidBrush(PaletteColor(i)), pen As New Pen(PaletteColor(i), 2)
+                    Select Case Kind(s)
+                        Case "line"
+                            If pts.Count > 1 Then g.DrawLines(pen, pts.ToArray) Else g.FillEllipse(br, pts(0).X - 3, pts(0).Y - 3, 6, 6)
+                        Case "area"
+                            pts.Add(New PointF(pts(pts.Count - 1).X, baseY))
+                            pts.Add(New PointF(pts(0).X, baseY))
+                            g.FillPolygon(br, pts.ToArray)
+                        Case "point"
+                            For Each p As PointF In pts
+                                g.FillEllipse(br, p.X - 4, p.Y - 4, 8, 8)
+                            Next
+                        Case Else
+                            Dim w As Single = slot * 0.8F / columns
+                            For Each p As PointF In pts
+                                g.FillRectangle(br, p.X - slot * 0.4F + column * w, Math.Min(p.Y, baseY), w, Math.Abs(baseY - p.Y))
+                            Next
+                            column += 1
+                    End Select
+                End Using
             Next
-        End Sub
-
-        Private Sub DrawSeries(ByVal g As Graphics, ByVal s As WinControl.Series, ByVal fill As Color, ByVal border As Color, ByVal dx As Integer, ByVal dy As Integer, ByVal plot As Rectangle, ByVal min As Double, ByVal max As Double, ByVal slot As Single, ByVal column As Integer, ByVal columns As Integer)
-            Dim pts As New List(Of PointF)
-            For j As Integer = 0 To s.Points.Count - 1
-                pts.Add(New PointF(plot.X + (j + 0.5F) * slot + dx, YPos(s.Points(j).YValues(0), min, max, plot) + dy))
-            Next
-            If pts.Count = 0 Then Return
-            Dim baseY As Single = YPos(Math.Max(min, Math.Min(max, 0)), min, max, plot) + dy
-            Using br As New SolidBrush(fill), pen As New Pen(fill, 2)
-                Select Case Kind(s)
-                    Case "line"
-                        If pts.Count > 1 Then g.DrawLines(pen, pts.ToArray) Else g.FillEllipse(br, pts(0).X - 3, pts(0).Y - 3, 6, 6)
-                    Case "area"
-                        pts.Add(New PointF(pts(pts.Count - 1).X, baseY))
-                        pts.Add(New PointF(pts(0).X, baseY))
-                        g.FillPolygon(br, pts.ToArray)
-                        If Not border.IsEmpty Then g.DrawPolygon(New Pen(border), pts.ToArray)
-                    Case "point"
-                        For Each p As PointF In pts
-                            g.FillEllipse(br, p.X - 4, p.Y - 4, 8, 8)
-                        Next
-                    Case Else
-                        Dim w As Single = slot * 0.8F / columns
-                        For Each p As PointF In pts
-                            Dim r As New RectangleF(p.X - slot * 0.4F + column * w, Math.Min(p.Y, baseY), w, Math.Abs(baseY - p.Y))
-                            g.FillRectangle(br, r)
-                            If Not border.IsEmpty Then g.DrawRectangle(New Pen(border), r.X, r.Y, r.Width, r.Height)
-                        Next
-                End Select
-            End Using
         End Sub
 
     End Class
