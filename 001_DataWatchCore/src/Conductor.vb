@@ -263,10 +263,15 @@ Public Class Conductor
 			'---
 			Dim ConnectionType As String
 			Dim ConnectionString As String
-			' Unlike the optional settings, type and connectString are read outside any Try. A
-			' connection lacking either throws out of Run and stops all remaining connections.
-			ConnectionType = connectionNode.Attributes("type").Value
-			ConnectionString = connectionNode.Attributes("connectString").Value
+			' A connection lacking either attribute gets an empty type, which each of its data
+			' tasks logs as unsupported.
+			Try
+				ConnectionType = connectionNode.Attributes("type").Value
+				ConnectionString = connectionNode.Attributes("connectString").Value
+			Catch exConn As Exception
+				ConnectionType = ""
+				ConnectionString = ""
+			End Try
 
 			emailNodes = connectionNode.SelectNodes("email")
 			For Each emailNode In emailNodes
@@ -951,7 +956,7 @@ ConnectionsLoopIncrement:
 				If Trim(PubFilename) = "" Then
 					TempFilename = System.IO.Path.GetFileName(FSU.GetTempFilename(".html"))
 				Else
-					TempFilename = Trim(PubFilename) & ".html"
+					TempFilename = btstrName & ".html"
 				End If
 				TempFilename = Path.GetTempPath() & TempFilename
 				FSU.WriteFile(TempFilename, TempHTML)
@@ -1065,7 +1070,7 @@ ConnectionsLoopIncrement:
 			strline2 = strStream2.ReadLine()
 			i = strline2.IndexOf("<img src=""")
 
-			If i > 0 Then
+			If i >= 0 Then
 				i2 = strline2.IndexOf("""", i + 10)
 				If i2 > 0 Then
 					Try

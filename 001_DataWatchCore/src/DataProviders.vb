@@ -197,11 +197,12 @@ Public Class OLEDBHelper
         For n = 0 To Tbl.Columns.Count - 1
             ' Assign parameters to insert command
             DBType = DataTypeSystemToOLEDB(Tbl.Columns.Item(n).DataType)
-            ' 0 is OleDbType.Empty, which means the type could not be mapped. No parameter is
-            ' added for that column.
+            ' 0 is OleDbType.Empty, which means the type could not be mapped. That column's
+            ' parameter stays NULL, so the parameters after it still line up with their columns.
             If DBType = 0 Then
                 Log.Add("Could not map column " & Tbl.Columns.Item(n).ColumnName _
                     & " system type " & Tbl.Columns(n).DataType.Name & " to OLEDB type")
+                Daptr.InsertCommand.Parameters.Add("@prm" & n + 1, OleDbType.VarChar).Value = DBNull.Value
             Else
                 ' Non-string columns report MaxLength -1, so 1024 is used as the size. The
                 ' source column name ties each parameter to its DataRow value.
@@ -227,8 +228,9 @@ Public Class OLEDBHelper
         Catch ex As System.Data.OleDb.OleDbException
             Log.Add("Error inserting blank line into sheet " & SheetNumber & ": " & ex.Message)
         End Try
-        ' The #...# form is a Jet date literal, so the timestamp lands as a date cell.
-        sSQL = "INSERT INTO [Sheet" & SheetNumber & "$] (F1) VALUES (#" & CStr(Now) & "#)"
+        ' The #...# form is a Jet date literal, so the timestamp lands as a date cell. Jet reads
+        ' it month first, whatever the machine's culture.
+        sSQL = "INSERT INTO [Sheet" & SheetNumber & "$] (F1) VALUES (#" & Now.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#)"
         Cmd = New OleDbCommand(sSQL, cn)
         Try
             Cmd.ExecuteNonQuery()
@@ -320,6 +322,7 @@ Public Class OLEDBHelper
             Dim key As Object = subkey.OpenSubKey(subkeyNames(I), False)
             'Search the key for the OLEDB provider
             ProviderInfo = SearchKeys(key)
+            key.Close()
 
             'If the key was retrieved populate the Providers array
             If ProviderInfo.Key IsNot Nothing Then
@@ -328,6 +331,7 @@ Public Class OLEDBHelper
                 Providers(count) = ProviderInfo
             End If
         Next
+        subkey.Close()
 
         'Sort the array 
         For I = 1 To Providers.Length
@@ -364,10 +368,13 @@ Public Class OLEDBHelper
 
             entryname = subkey.GetValueNames
             'Save the GUID and Name of the Provider in Entry() variable
-            ProviderEntry.Key = key.OpenSubKey("ProgID", False).GetValue(entryname(0))
+            Dim progIdKey As Microsoft.Win32.RegistryKey = key.OpenSubKey("ProgID", False)
+            ProviderEntry.Key = progIdKey.GetValue(entryname(0))
+            progIdKey.Close()
 
             entryname = subkey.GetValueNames
             ProviderEntry.Value = subkey.GetValue(entryname(0))
+            subkey.Close()
         End If
         Return ProviderEntry
     End Function

@@ -191,6 +191,7 @@ Public Class HTMLUtil
                             'the rest is the tiff image data...
 
                             ImageData.Write(Bytes, 0, Bytes.Length - 0)
+                            ImageData.Position = 0
                             Graph = Drawing.Image.FromStream(ImageData)
 
                         Catch ex As Exception
@@ -202,6 +203,8 @@ Public Class HTMLUtil
                         ' Table number -1 keeps this image out of the chart layout. Height and
                         ' width come from the decoded image.
                         NewChart = New GadamiChart(TmpFile, -1, CStr(Graph.Height), CStr(Graph.Width), "")
+                        Graph.Dispose()
+                        ImageData.Dispose()
                         Graphs.Add(NewChart)
                         TitleStr &= "<td" & GridCols(I2 - 1).Align & "><img src=""" & NewChart._filename & """></td>"
                     Else

@@ -19,9 +19,11 @@ Public Class XMLUtil
         Dim RootAttributes As New System.Xml.Serialization.XmlRootAttribute("connections")
         Dim DS As New System.Xml.Serialization.XmlSerializer(GetType(NewDataSet), RootAttributes)
         Dim objects As NewDataSet
-        objects = DS.Deserialize(reader)
-
-        reader.Close()
+        Try
+            objects = DS.Deserialize(reader)
+        Finally
+            reader.Close()
+        End Try
         Return objects
     End Function
 
@@ -62,19 +64,21 @@ Public Class XMLUtil
         mxmlReader.Schemas.Add(xcol)
 
         'Read and validate the XML data.
-        While (mxmlReader.Read())
-        End While
-
-        mxmlReader.Close()
-        mxmlReader = Nothing
-        tr.Close()
-        tr = Nothing
-        fs.Close()
-        fs = Nothing
-        trXsd.Close()
-        trXsd = Nothing
-        fsXsd.Close()
-        fsXsd = Nothing
+        Try
+            While (mxmlReader.Read())
+            End While
+        Finally
+            mxmlReader.Close()
+            mxmlReader = Nothing
+            tr.Close()
+            tr = Nothing
+            fs.Close()
+            fs = Nothing
+            trXsd.Close()
+            trXsd = Nothing
+            fsXsd.Close()
+            fsXsd = Nothing
+        End Try
 
         RaiseEvent Progress("Finish validation")
         RaiseEvent Progress("-----")

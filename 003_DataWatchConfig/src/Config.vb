@@ -1073,10 +1073,14 @@ Public Class Config
 
                     Dim oFreq2 As NewDataSet.frequencyRow
                     For Each oFreq2 In .GetfrequencyRows
-                        ' CByte accepts only whole values from 0 to 255. For example, "7" is
-                        ' stored as 7, while "300" or "" throw out of this method.
-                        oFreq2.frequency_text = CByte(frmEmail.txtFrequency.Text)
-                        oFreq2.type = frmEmail.m_sFreqCode
+                        ' The dialog lets through only values from 0 to 255, which CByte takes. A
+                        ' cleared box removes the frequency, so the task runs every time.
+                        If Trim(frmEmail.txtFrequency.Text) = "" Then
+                            oFreq2.Delete()
+                        Else
+                            oFreq2.frequency_text = CByte(frmEmail.txtFrequency.Text)
+                            oFreq2.type = frmEmail.m_sFreqCode
+                        End If
                         Exit For
                     Next
 
@@ -1619,13 +1623,14 @@ Public Class Config
 #End Region
 
     Private Sub Config_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
-        ' Cancel keeps the form open, Yes saves before closing, and No closes without saving.
-        If m_oObjects.HasChanges Or m_bForceChanges Then
+        ' Cancel keeps the form open, Yes saves before closing (a failed save keeps it open), and No
+        ' closes without saving. A file that never loaded has nothing to save.
+        If m_oObjects IsNot Nothing AndAlso (m_oObjects.HasChanges Or m_bForceChanges) Then
             Select Case MsgBox("Do you want to save the changes?", MsgBoxStyle.YesNoCancel)
                 Case MsgBoxResult.Cancel
                     e.Cancel = True
                 Case MsgBoxResult.Yes
-                    SaveFile()
+                    e.Cancel = Not SaveFile()
                 Case Else
             End Select
         End If
@@ -1670,6 +1675,7 @@ Public Class Config
             If Not LoadMe() Then
                 ' The form closes when the file cannot be read or the tree check fails.
                 Me.Close()
+                Return
             End If
         End If
 

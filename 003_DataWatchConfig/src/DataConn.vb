@@ -105,19 +105,18 @@ Public Class DataConn
     Private Sub Deserialize(ByVal type As String)
         Dim sAdvanced As String
         Try
-            ' Each value is taken as the text between the first and the second '='. Pieces
-            ' with no '=' go to the advanced options. This includes the empty piece after a
-            ' final ';', so a non-empty advanced string ends with an extra ';'. A Nothing
-            ' m_sConn throws, and the catch leaves the designer defaults in place.
+            ' Each value is taken as the text after the first '='. Pieces with no '=' go to
+            ' the advanced options. This includes the empty piece after a final ';', so a
+            ' non-empty advanced string ends with an extra ';'. A Nothing m_sConn throws,
+            ' and the catch leaves the designer defaults in place.
             Dim s() As String = m_sConn.Split(";")
             Dim ss As String
             Dim ssDivided() As String
             For Each ss In s
-                ssDivided = ss.Split("=")
+                ssDivided = ss.Split(New Char() {"="c}, 2)
                 If ssDivided.Length > 1 Then
-                    ' The branch follows m_sType. For ODBC, keys other than dsn, uid and pwd
-                    ' are dropped rather than kept as advanced options. For an unknown type,
-                    ' every key=value pair is dropped.
+                    ' The branch follows m_sType. Keys that have no box of their own are kept
+                    ' as advanced options. For an unknown type, every key=value pair is dropped.
                     Select Case LCase(m_sType)
                         Case "sql"
                             ' The name box is filled only when the string has at least one
@@ -153,6 +152,8 @@ Public Class DataConn
                                     txtUserODBC.Text = ssDivided(1)
                                 Case "pwd"
                                     txtPasswordODBC.Text = ssDivided(1)
+                                Case Else
+                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & ss
                             End Select
                         Case "oledb"
                             txtConnNameOLEDB.Text = m_sConnName
@@ -455,6 +456,7 @@ Public Class DataConn
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 m_sAdvanced = .txtAdvanced.Text
             End If
+            .Dispose()
         End With
     End Sub
 

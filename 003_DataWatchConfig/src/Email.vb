@@ -128,8 +128,8 @@ Public Class Email
             Me.lblError.Text = "SQL is required"
             Me.TabControl1.SelectedTab = Me.tabBasic
             Me.txtSQL.Focus()
-        ElseIf Trim(Me.txtFrequency.Text) <> "" And Not IsNumeric(Me.txtFrequency.Text) Then
-            Me.lblErrorAdvanced.Text = "Frequency must be a number"
+        ElseIf Trim(Me.txtFrequency.Text) <> "" And Not Byte.TryParse(Me.txtFrequency.Text, New Byte) Then
+            Me.lblErrorAdvanced.Text = "Frequency must be a whole number from 0 to 255"
             Me.TabControl1.SelectedTab = Me.tabAdvanced
             Me.txtFrequency.Focus()
         ElseIf Trim(Me.txtFrequency.Text) <> "" And Me.cboFrequency.Text = "<select>" Then
@@ -195,7 +195,7 @@ Public Class Email
         Catch
             Me.OpenFileDialog1.FileName = ""
         End Try
-        Me.OpenFileDialog1.Filter = "XSL Files (*.xsl)|*.xsl|XSLT Files (*.xlst)|*.xlst|All Files (*.*)|*.*"
+        Me.OpenFileDialog1.Filter = "XSL Files (*.xsl)|*.xsl|XSLT Files (*.xslt)|*.xslt|All Files (*.*)|*.*"
         If Me.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Me.txtTransform.Text = Me.OpenFileDialog1.FileName
         End If

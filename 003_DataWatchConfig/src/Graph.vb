@@ -134,6 +134,12 @@ Public Class Graph
             Next
             m_oSeries = oSeries
             m_nSeriesCount -= 1
+            ' A series in edit that is deleted leaves edit mode; one after the deleted series moves up.
+            If nIndex2 = m_nEditIndex Then
+                m_bEditMode = False
+            ElseIf nIndex2 < m_nEditIndex Then
+                m_nEditIndex -= 1
+            End If
 
             m_bSeriesChanged = True
         Catch ex As Exception

@@ -67,9 +67,6 @@ Public Class ConfigTests
         WithDialogs(AddressOf Startup.Main)
         Assert.Contains(Shown, Function(t) t.Contains("Unable to read emails.xml configuration file."))
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is Config)
-        ' The failed load leaves its reader to the garbage collector, which releases the file.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
     <Fact>
@@ -112,6 +109,7 @@ Public Class ConfigTests
                             lblError = dlg.lblErrorODBC.Text
                             dlg.txtConnNameODBC.Text = "warehouse"
                             dlg.txtDSN.Text = "DataWatchTest"
+                            dlg.txtPasswordODBC.Text = "pa=ss"
                             dlg.btnTestODBC.PerformClick()
                             dlg.btnOK.PerformClick()
                         End Sub)
@@ -127,6 +125,8 @@ Public Class ConfigTests
                         End Sub)
         WithDialogs(AddressOf frm.mnuiEditConn.PerformClick)
         Assert.Equal("stock", frm.TreeView1.Nodes(0).Nodes(1).Text)
+        frm.mnuiSave.PerformClick()
+        Assert.Equal("dsn=DataWatchTest;uid=;pwd=pa=ss;", CType(LoadXml().SelectSingleNode("//connection[@ID='stock']"), XmlElement).GetAttribute("connectString"))
         Answers.Enqueue(Sub(box) Press(box, "Yes"))
         WithDialogs(AddressOf frm.mnuiDelete.PerformClick)
         frm.mnuiSave.PerformClick()
@@ -153,6 +153,11 @@ Public Class ConfigTests
                             dlg.btnPreview.PerformClick()
                             dlg.txtTo.Text = "ann@example.com"
                             dlg.txtSubject.Text = "Daily orders"
+                            dlg.txtFrequency.Text = "300"
+                            dlg.cboFrequency.Text = "days"
+                            dlg.btnOK.PerformClick()
+                            lblError &= " / " & dlg.lblErrorAdvanced.Text
+                            dlg.txtFrequency.Text = "2"
                             dlg.btnOK.PerformClick()
                         End Sub)
         Answers.Enqueue(Sub(f)
@@ -160,13 +165,14 @@ Public Class ConfigTests
                             f.Close()
                         End Sub)
         WithDialogs(AddressOf frm.mnuiAddEmail.PerformClick)
-        Assert.Equal("Data Task name is required", lblError)
+        Assert.Equal("Data Task name is required / Frequency must be a whole number from 0 to 255", lblError)
         Assert.Equal(3, previewRows)
         Dim task As TreeNode = frm.TreeView1.Nodes(0).Nodes(0).Nodes(0)
         Assert.Equal("daily", task.Text)
         ClickNode(frm, task)
         Answers.Enqueue(Sub(f)
                             CType(f, DataWatchConfig.Email).txtSubject.Text = "Orders today"
+                            CType(f, DataWatchConfig.Email).txtFrequency.Text = ""
                             CType(f, DataWatchConfig.Email).btnOK.PerformClick()
                         End Sub)
         WithDialogs(AddressOf frm.mnuiEditEmail.PerformClick)
@@ -175,6 +181,7 @@ Public Class ConfigTests
         Assert.Equal("daily", email.GetAttribute("ID"))
         Assert.Equal("Orders today", email.SelectSingleNode("subject").InnerText)
         Assert.Equal("email", CType(email.SelectSingleNode("to"), XmlElement).GetAttribute("type"))
+        Assert.Null(email.SelectSingleNode("frequency"))
         Answers.Enqueue(Sub(box) Press(box, "Yes"))
         WithDialogs(AddressOf frm.mnuiDelete.PerformClick)
         Assert.Empty(frm.TreeView1.Nodes(0).Nodes(0).Nodes)
@@ -193,12 +200,18 @@ Public Class ConfigTests
                             dlg.cboLocation.Text = "bottom"
                             dlg.TabControl1.SelectedTab = dlg.tpgData
                             dlg.txtXCol.Text = "customer"
-                            For Each column As String In New String() {"amount", "amount"}
+                            For Each column As String In New String() {"amount", "amount", "amount"}
                                 dlg.txtYCol.Text = column
                                 dlg.cboChartType.Text = "Column"
                                 dlg.cboYType.Text = "Primary"
                                 dlg.btnSave.PerformClick()
                             Next
+                            dlg.lstSeries.SelectedIndex = 2
+                            dlg.btnEdit.PerformClick()
+                            dlg.lstSeries.SelectedIndex = 0
+                            dlg.btnDelete.PerformClick()
+                            dlg.txtYCol.Text = "customer"
+                            dlg.btnSave.PerformClick()
                             dlg.TabControl1.SelectedTab = dlg.tpgAppear
                             dlg.btnWizard.PerformClick()
                             dlg.btnOK.PerformClick()
@@ -224,7 +237,7 @@ Public Class ConfigTests
         frm.mnuiSave.PerformClick()
         Dim graph As XmlElement = CType(LoadXml().SelectSingleNode("//graph"), XmlElement)
         Assert.Equal("totals", graph.GetAttribute("ID"))
-        Assert.Equal(2, graph.SelectNodes("series").Count)
+        Assert.Equal("customer", CType(graph.SelectNodes("series")(1), XmlElement).GetAttribute("dataColumn"))
         Assert.Contains("title=""Orders chart""", graph.SelectSingleNode("appearanceXML").InnerText)
         Answers.Enqueue(Sub(box) Press(box, "Yes"))
         WithDialogs(AddressOf frm.mnuiDelete.PerformClick)
@@ -247,6 +260,13 @@ Public Class ConfigTests
                         End Sub)
         WithDialogs(AddressOf frm.mnuiSMTP.PerformClick)
         Assert.False(frm.mnuiRun.Enabled)
+        File.Delete(EmailsXml)
+        Directory.CreateDirectory(EmailsXml)
+        Answers.Enqueue(Sub(box) Press(box, "Yes"))
+        WithDialogs(AddressOf frm.Close)
+        Directory.Delete(EmailsXml)
+        Assert.Contains(Shown, Function(t) t.Contains("Error saving file"))
+        Assert.True(frm.Visible)
         Answers.Enqueue(Sub(box) Press(box, "Yes"))
         WithDialogs(AddressOf frm.Close)
         Assert.Contains(Shown, Function(t) t.Contains("Do you want to save the changes?"))

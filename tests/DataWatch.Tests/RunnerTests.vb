@@ -108,12 +108,14 @@ Public Class RunnerTests
     Public Sub FtpTaskUploadsPageImagesAndAttachments()
         Dim folder As String = "up" & Guid.NewGuid().ToString("N")
         Directory.CreateDirectory(Path.Combine(FtpDir, folder))
+        Directory.CreateDirectory(Path.Combine(FtpDir, folder & "named"))
         Dim earlier As String = Path.Combine(TestDir, "pub" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(earlier)
         WriteEmailsXml(Connection("odbc", CreateDatabase(),
             "<email ID=""file""><sql>SELECT 1</sql><to type=""file"" /><pubPath>" & earlier & "</pubPath><pubFilename>earlier</pubFilename></email>" &
             "<email ID=""ftp"" XML=""yes""><sql>SELECT customer, amount FROM orders</sql><to type=""ftp"" /><pubServer>127.0.0.1</pubServer><pubPort>2121</pubPort><pubPath>" & folder & "</pubPath>" &
-            "<graph ID=""g"" tableNumber=""1"" location=""right"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Pie"" yAxisType=""Primary"" /></graph></email>"))
+            "<graph ID=""g"" tableNumber=""1"" location=""right"" xAxisColumn=""customer""><series dataColumn=""amount"" chartType=""Pie"" yAxisType=""Primary"" /></graph></email>" &
+            "<email ID=""named""><sql>SELECT 1</sql><to type=""ftp"" /><pubServer>127.0.0.1</pubServer><pubPort>2121</pubPort><pubPath>" & folder & "named</pubPath><pubFilename>sales.htm</pubFilename></email>"))
         Dim log As String = RunConductor()
         Assert.DoesNotContain("Error", log)
         Dim uploaded As String = Path.Combine(FtpDir, folder)
@@ -123,13 +125,14 @@ Public Class RunnerTests
         Assert.Contains("<td>Bob</td>", File.ReadAllText(pages(0)))
         Assert.Single(Directory.GetFiles(uploaded, "*.xml"))
         Assert.Single(Directory.GetFiles(Path.Combine(uploaded, "images"), "*.png"))
+        Assert.True(File.Exists(Path.Combine(FtpDir, folder & "named", "sales.html")))
     End Sub
 
     <Fact>
     Public Sub SkippedTasksAreLogged()
         Dim s As String = Subject()
         Dim db As String = CreateDatabase()
-        WriteEmailsXml(Connection("odbc", db,
+        WriteEmailsXml("<connection ID=""untyped"" connectString=""""><email ID=""x""><sql>SELECT 1</sql></email></connection>" & Connection("odbc", db,
             "<email ID=""off"" enabled=""no""><sql>SELECT 1</sql><to>x@example.com</to><subject>" & s & "</subject></email>" &
             "<email ID=""cond""><conditionSql>SELECT * FROM orders WHERE amount &gt; 100</conditionSql><sql>SELECT 1</sql><to>x@example.com</to><subject>" & s & "</subject></email>" &
             "<email ID=""freq" & s & """><sql>SELECT customer FROM orders</sql><to>x@example.com</to><subject>" & s & "</subject><frequency type=""d"">2</frequency></email>") &
@@ -138,6 +141,7 @@ Public Class RunnerTests
         Assert.Contains("Disabled", first)
         Assert.Contains("Condition sql not satisfied", first)
         Assert.Contains("Unsupported connection type: xyz", first)
+        Assert.Contains("Unsupported connection type: " & Environment.NewLine, first)
         Assert.Single(Mails(s))
         Dim second As String = RunConductor()
         Assert.Contains("Not yet time to run this email", second)
