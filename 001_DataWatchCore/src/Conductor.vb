@@ -32,10 +32,7 @@ Public Class Conductor
 		Select Case LCase(connectionrow.type)
 			Case "oledb"
 				Try
-					'declare and fill dataset
-					Dim myDataSet As DataSet
-					myDataSet = OLEDBHelper.ExecuteDataSet(connectionrow.connectString, emailrow.sql)
-					Return myDataSet
+					Return OLEDBHelper.ExecuteDataSet(connectionrow.connectString, emailrow.sql)
 
 				Catch ex As System.Data.OleDb.OleDbException
 					errmsg = ex.Message
@@ -45,10 +42,7 @@ Public Class Conductor
 
 			Case "sql"
 				Try
-					'declare and fill dataset
-					Dim myDataSet As DataSet
-					myDataSet = SqlHelper.ExecuteDataset(connectionrow.connectString, CommandType.Text, emailrow.sql)
-					Return myDataSet
+					Return SqlHelper.ExecuteDataset(connectionrow.connectString, CommandType.Text, emailrow.sql)
 
 				Catch ex As System.Data.SqlClient.SqlException
 					errmsg = ex.Message
@@ -58,10 +52,7 @@ Public Class Conductor
 
 			Case "odbc"
 				Try
-					'declare and fill dataset
-					Dim myDataSet As DataSet
-					myDataSet = ODBCHelper.ExecuteDataSet(connectionrow.connectString, emailrow.sql)
-					Return myDataSet
+					Return ODBCHelper.ExecuteDataSet(connectionrow.connectString, emailrow.sql)
 
 				Catch ex As Data.Odbc.OdbcException
 					errmsg = ex.Message
@@ -81,15 +72,15 @@ Public Class Conductor
 		Dim bBurstByTo As Boolean
 		Dim bSendXLS, bSendXML, bSendCSV As Boolean
 		Dim bTotal, bAverage As Boolean
-		Dim bHash As Boolean
-		Dim HashFTP As Boolean
+		Dim bToFile As Boolean
+		Dim bToFTP As Boolean
 		Dim bIsLimitExceeded As Boolean
 		Dim nItemCount As Integer
 		Dim nConnCount As Integer
 		Dim nEmailCount As Integer
 		Dim nEmailInstanceCount As Integer
 		Dim HTML As String
-		Dim ConnectionID3 As String
+		Dim RunMarkerID As String
 		Dim FreqType As String
 		Dim strTo As String
 
@@ -287,8 +278,8 @@ Public Class Conductor
 				MasterDataSet = Nothing
 				BurstDataSet = Nothing
 				bBurstByTo = False
-				bHash = False
-				HashFTP = False
+				bToFile = False
+				bToFTP = False
 
 				'check if enabled
 				Try
@@ -306,22 +297,22 @@ Public Class Conductor
 
 
 				'---
-				'does connection have an ID?
+				'does the data task have an ID?
 				'---
 				If bGoAhead Then
-					Dim connectionID2 As String
+					Dim emailID As String
 					Try
-						connectionID2 = Trim(emailNode.Attributes("ID").Value)
+						emailID = Trim(emailNode.Attributes("ID").Value)
 					Catch exConID As Exception
-						connectionID2 = ""
+						emailID = ""
 					End Try
-					If connectionID2 = "" Then
+					If emailID = "" Then
 						' With no ID attribute the schedule marker is keyed by the task's running
 						' position across all connections. Adding, removing or reordering tasks
 						' then makes a task read another task's last-run time.
-						ConnectionID3 = CStr(nEmailCount)
+						RunMarkerID = CStr(nEmailCount)
 					Else
-						ConnectionID3 = connectionID2
+						RunMarkerID = emailID
 					End If
 
 					'---
@@ -350,8 +341,8 @@ Public Class Conductor
 							Catch exATT As Exception
 							End Try
 							If FreqType <> "" Then
-								If connectionID2 = "" Then moLog.Add("An ID attribute for this Email tag is recommended")
-								bGoAhead = IsReadyToRun(ConnectionID3, Freq, FreqType)
+								If emailID = "" Then moLog.Add("An ID attribute for this Email tag is recommended")
+								bGoAhead = IsReadyToRun(RunMarkerID, Freq, FreqType)
 								If Not bGoAhead Then moLog.Add("Not yet time to run this email")
 							End If
 						End If
@@ -388,8 +379,8 @@ Public Class Conductor
 						sLineToType = LCase(Trim(emailTo.Attributes("type").Value))
 						bLineToIsSql = sLineToType = "sql"
 						bBurstByTo = sLineToType = "burst"
-						bHash = sLineToType = "file"
-						HashFTP = sLineToType = "ftp"
+						bToFile = sLineToType = "file"
+						bToFTP = sLineToType = "ftp"
 					Catch
 					End Try
 					Try
@@ -721,13 +712,13 @@ Public Class Conductor
 								End If
 
 								If bGoAhead Then
-									If bHash Then
+									If bToFile Then
 										Try
 											ShipToFileSystem(bTransform, HTML, Charts, Attachments, pubPath, pubFilename, pubImagesPath)
 										Catch exx As Exception
 											moLog.Add("Error copying files: " & exx.Message)
 										End Try
-									ElseIf HashFTP Then
+									ElseIf bToFTP Then
 										Try
 											ShipToFTPServer(bTransform, HTML, Charts, Attachments, pubPath, pubFilename, pubImagesPath, pubServer, pubPort, pubUsername, pubPassword)
 										Catch exx As Exception
@@ -779,7 +770,7 @@ Public Class Conductor
 									' waits a full interval. It is written inside the burst loop,
 									' so each burst pass rewrites it.
 									If FreqType <> "" Then
-										SetRunmarker(ConnectionID3)
+										SetRunmarker(RunMarkerID)
 									End If
 
 								End If
@@ -894,7 +885,7 @@ ConnectionsLoopIncrement:
 		Dim TempHTML As String = HTML
 		Dim sUserName As String
 		Dim PFilename As String = Trim(PubFilename)
-		Dim btstrName As String
+		Dim BaseName As String
 		Dim TempFilename As String
 		Dim PImagesPath As String = Trim(PubImagesPath)
 		' Defaults are port 21 and an anonymous login.
@@ -905,9 +896,9 @@ ConnectionsLoopIncrement:
 		' from their first dot, so "x1.xls" is uploaded as "sales.xls". They are copied to the
 		' temp folder under that name first, because the upload takes a local file.
 		If InStr(PFilename, ".") > 1 Then
-			btstrName = Left(PFilename, InStr(PFilename, ".") - 1)
+			BaseName = Left(PFilename, InStr(PFilename, ".") - 1)
 		Else
-			btstrName = PFilename
+			BaseName = PFilename
 		End If
 
 		F = New FTPUtil(PubServer, PubPath, sUserName, PubPassword, iPort)
@@ -919,7 +910,7 @@ ConnectionsLoopIncrement:
 				If Trim(PubFilename) = "" Then
 					F.UploadFile(File._FullFilename)
 				Else
-					TempFilename = btstrName & Mid(File._Filename, InStr(File._Filename, "."))
+					TempFilename = BaseName & Mid(File._Filename, InStr(File._Filename, "."))
 					TempFilename = Path.GetTempPath() & TempFilename
 					System.IO.File.Copy(File._FullFilename, TempFilename, True)
 					F.UploadFile(TempFilename)
@@ -956,7 +947,7 @@ ConnectionsLoopIncrement:
 				If Trim(PubFilename) = "" Then
 					TempFilename = System.IO.Path.GetFileName(FSU.GetTempFilename(".html"))
 				Else
-					TempFilename = btstrName & ".html"
+					TempFilename = BaseName & ".html"
 				End If
 				TempFilename = Path.GetTempPath() & TempFilename
 				FSU.WriteFile(TempFilename, TempHTML)
@@ -979,24 +970,24 @@ ConnectionsLoopIncrement:
 		Dim ImagesPath As String
 		Dim TempHTML As String = HTML
 		Dim PFilename As String = Trim(PubFilename)
-		Dim btstrName As String
+		Dim BaseName As String
 		Dim TempFilename As String
 		Dim PImagesPath As String = Trim(PubImagesPath)
 		Dim PPath As String = Trim(PubPath)
 		' The target folder gets one trailing backslash so file names can be appended directly.
 		If Right(PPath, 1) <> "\" Then PPath = PPath & "\"
 		If InStr(PFilename, ".") > 1 Then
-			btstrName = Left(PFilename, InStr(PFilename, ".") - 1)
+			BaseName = Left(PFilename, InStr(PFilename, ".") - 1)
 		Else
-			btstrName = PFilename
+			BaseName = PFilename
 		End If
 
 		'attachments
 		For Each File In Attachments
-			If btstrName = "" Then
+			If BaseName = "" Then
 				TempFilename = File._Filename
 			Else
-				TempFilename = btstrName & Mid(File._Filename, InStr(File._Filename, "."))
+				TempFilename = BaseName & Mid(File._Filename, InStr(File._Filename, "."))
 			End If
 			System.IO.File.Copy(File._FullFilename, PPath & TempFilename, True)
 		Next
@@ -1032,10 +1023,10 @@ ConnectionsLoopIncrement:
 			'---
 			'write html file
 			'---
-			If btstrName = "" Then
+			If BaseName = "" Then
 				TempFilename = System.IO.Path.GetFileName(FSU.GetTempFilename(".html"))
 			Else
-				TempFilename = btstrName & ".html"
+				TempFilename = BaseName & ".html"
 			End If
 			'output an html file
 
@@ -1059,22 +1050,22 @@ ConnectionsLoopIncrement:
 	''' and files that cannot be deleted are ignored.
 	''' </summary>
 	Private Sub DeleteImages(ByVal HTMLFilename As String, ByVal Path As String)
-		Dim strStream2 As System.IO.StreamReader
-		Dim strline2 As String
+		Dim strStream As System.IO.StreamReader
+		Dim strLine As String
 		Dim i, i2 As Integer
 		Dim strImageFilename As String
 
-		strStream2 = System.IO.File.OpenText(HTMLFilename)
+		strStream = System.IO.File.OpenText(HTMLFilename)
 
-		Do While strStream2.Peek >= 0
-			strline2 = strStream2.ReadLine()
-			i = strline2.IndexOf("<img src=""")
+		Do While strStream.Peek >= 0
+			strLine = strStream.ReadLine()
+			i = strLine.IndexOf("<img src=""")
 
 			If i >= 0 Then
-				i2 = strline2.IndexOf("""", i + 10)
+				i2 = strLine.IndexOf("""", i + 10)
 				If i2 > 0 Then
 					Try
-						strImageFilename = strline2.Substring(i + 10, i2 - i - 10)
+						strImageFilename = strLine.Substring(i + 10, i2 - i - 10)
 						System.IO.File.Delete(Path & strImageFilename.Replace("/", "\"))
 					Catch exx As Exception
 					End Try
@@ -1082,7 +1073,7 @@ ConnectionsLoopIncrement:
 			End If
 		Loop
 
-		strStream2.Close()
+		strStream.Close()
 
 	End Sub
 End Class
