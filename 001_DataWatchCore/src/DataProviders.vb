@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Microsoft
 Imports System.Data.OleDb
 Imports System.Data.Odbc
 Imports Microsoft.Win32
@@ -173,7 +172,7 @@ Public Class OLEDBHelper
         Next
         ' Headings beyond the table are cleared up to F127. For a 3-column table, F1 to F3 get
         ' the names and F4 to F127 are set to NULL.
-        For n = Tbl.Columns.Count To 126
+        For n = Tbl.Columns.Count To MaxCols - 1
             sSQL = sSQL & IIf(sSQL = "", "", ", ") & "F" & CStr(n + 1) & " = NULL"
         Next
         ' There is no WHERE clause. At this point the sheet holds only its headings row, so
@@ -260,8 +259,8 @@ Public Class OLEDBHelper
     ''' The type is matched by full name, so a single Byte and a Byte() both map to
     ''' LongVarBinary. Any type not listed returns 0.
     ''' </summary>
-    Private Shared Function DataTypeSystemToOLEDB(ByVal Typex As Type) As OleDbType
-        Select Case Typex.ToString
+    Private Shared Function DataTypeSystemToOLEDB(ByVal SystemType As Type) As OleDbType
+        Select Case SystemType.ToString
             Case "System.Boolean" : Return OleDbType.Boolean
             Case "System.Byte", "System.Byte[]" : Return OleDbType.LongVarBinary
             Case "System.Char" : Return OleDbType.Char
@@ -290,7 +289,7 @@ Public Class OLEDBHelper
     Private Shared Function GetAllColNames() As String
         Dim i As Integer, sFields As String = ""
         For i = 1 To MaxCols
-            sFields = sFields & IIf(CBool(i = 1), "", ", ") & "col" & CStr(i)
+            sFields = sFields & IIf(i = 1, "", ", ") & "col" & CStr(i)
         Next
         Return sFields
     End Function
@@ -318,8 +317,7 @@ Public Class OLEDBHelper
         'Get and loop through the subkeys
         Dim subkeyNames() As String = subkey.GetSubKeyNames
         For I = 0 To subkeyNames.Length - 1
-            ' Declared as Object, so the call to SearchKeys is late-bound.
-            Dim key As Object = subkey.OpenSubKey(subkeyNames(I), False)
+            Dim key As RegistryKey = subkey.OpenSubKey(subkeyNames(I), False)
             'Search the key for the OLEDB provider
             ProviderInfo = SearchKeys(key)
             key.Close()

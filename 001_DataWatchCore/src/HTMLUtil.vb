@@ -6,7 +6,7 @@ Public Class HTMLUtil
         Dim HTML As String = ""
         Dim Tbl As DataTable, I As Integer
         Dim I2 As Integer
-        Dim TableNum As Integer = 0
+        Dim CellCount As Integer = 0
         Dim TotCols As Integer = 0
         Dim TotTopCharts As Integer = 0, TotMiddleCharts As Integer = 0, TotBottomCharts As Integer = 0
         Dim TopCharts, MiddleCharts, BottomCharts As Integer
@@ -48,24 +48,24 @@ Public Class HTMLUtil
             I += 1
             TableProps.TableNumber = I
             Found = False
-            TableNum = 0
+            CellCount = 0
             For Each Chart In Graphs
                 If Chart._Tablenumber = I And LCase(Chart._Location) = "top" Then
                     If Not Found Then HTML &= "<tr>" : Found = True
-                    TableNum += 1
+                    CellCount += 1
                     HTML &= "<td>" & GetChartHTML(Chart) & "</td>"
                 End If
             Next
             If Found Then HTML &= "</tr>"
             HTML &= "<tr>"
-            TableNum = 0
+            CellCount = 0
             For Each Chart In Graphs
                 If Chart._Tablenumber = I And LCase(Chart._Location) = "left" Then
-                    TableNum += 1
+                    CellCount += 1
                     HTML &= "<td>" & GetChartHTML(Chart) & "</td>"
                 End If
             Next
-            TableNum += 1
+            CellCount += 1
             ' IIf evaluates both arguments, so DataTableToHTML runs even when ShowTables is False.
             ' Its temp image files are still written and added to Graphs. The call sits between
             ' the chart loops because adding to Graphs inside a For Each over it would throw.
@@ -73,25 +73,25 @@ Public Class HTMLUtil
 
             For Each Chart In Graphs
                 If Chart._Tablenumber = I And LCase(Chart._Location) = "right" Then
-                    TableNum += 1
+                    CellCount += 1
                     HTML &= "<td>" & GetChartHTML(Chart) & "</td>"
                 End If
             Next
             ' Pads the row up to TotCols. For example, with TotCols = 3, one left chart plus the
-            ' table gives TableNum = 2, so one empty cell is added.
-            For I2 = TableNum + 1 To TotCols : HTML &= "<td>&nbsp;&nbsp;&nbsp;</td>" : Next I2
+            ' table gives CellCount = 2, so one empty cell is added.
+            For I2 = CellCount + 1 To TotCols : HTML &= "<td>&nbsp;&nbsp;&nbsp;</td>" : Next I2
             HTML &= "</tr>"
             Found = False
-            TableNum = 0
+            CellCount = 0
             For Each Chart In Graphs
                 If Chart._Tablenumber = I And LCase(Chart._Location) = "bottom" Then
                     If Not Found Then HTML &= "<tr>" : Found = True
-                    TableNum += 1
+                    CellCount += 1
                     HTML &= "<td>" & GetChartHTML(Chart) & "</td>"
                 End If
             Next
             If Found Then
-                For I2 = TableNum + 1 To TotCols : HTML &= "<td>&nbsp;&nbsp;&nbsp;</td>" : Next I2
+                For I2 = CellCount + 1 To TotCols : HTML &= "<td>&nbsp;&nbsp;&nbsp;</td>" : Next I2
             End If
             If Found Then HTML &= "</tr>"
         Next
@@ -99,7 +99,7 @@ Public Class HTMLUtil
         Return HTML
     End Function
 
-    Private Function GetChartHTML(ByVal chart As GadamiChart)
+    Private Function GetChartHTML(ByVal chart As GadamiChart) As String
         Dim Tmp As String = "<img src=""" & chart._Filename & """"
         If chart._Height <> "" Then Tmp &= " height=""" & chart._Height & """"
         If chart._Width <> "" Then Tmp &= " width=""" & chart._Width & """"
@@ -177,10 +177,10 @@ Public Class HTMLUtil
                     If Tbl.Columns(I2 - 1).DataType.UnderlyingSystemType.Name = "Byte[]" Then
                         Dim Bytes As Byte()
                         Dim ImageData As System.IO.MemoryStream
-                        Dim Graph As System.Drawing.Image
+                        Dim Picture As System.Drawing.Image
                         Dim TmpFile As String
                         Const ImageHeader As Integer = 78
-                        Dim NewChart As Object
+                        Dim NewChart As GadamiChart
                         Bytes = Tbl.DefaultView.Item(I - 1).Item(I2 - 1)
                         ImageData = New System.IO.MemoryStream(Bytes)
                         TmpFile = FileU.GetTempFilename(".jpg")
@@ -190,23 +190,23 @@ Public Class HTMLUtil
                             'first 78 bytes is a file header that we dont need...
                             'the rest is the tiff image data...
 
-                            ImageData.Write(Bytes, 0, Bytes.Length - 0)
+                            ImageData.Write(Bytes, 0, Bytes.Length)
                             ImageData.Position = 0
-                            Graph = Drawing.Image.FromStream(ImageData)
+                            Picture = Drawing.Image.FromStream(ImageData)
 
                         Catch ex As Exception
                             ImageData = New System.IO.MemoryStream(Bytes, ImageHeader, Bytes.Length - ImageHeader)
-                            Graph = Drawing.Image.FromStream(ImageData)
+                            Picture = Drawing.Image.FromStream(ImageData)
                         End Try
 
-                        Graph.Save(TmpFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        Picture.Save(TmpFile, System.Drawing.Imaging.ImageFormat.Jpeg)
                         ' Table number -1 keeps this image out of the chart layout. Height and
                         ' width come from the decoded image.
-                        NewChart = New GadamiChart(TmpFile, -1, CStr(Graph.Height), CStr(Graph.Width), "")
-                        Graph.Dispose()
+                        NewChart = New GadamiChart(TmpFile, -1, CStr(Picture.Height), CStr(Picture.Width), "")
+                        Picture.Dispose()
                         ImageData.Dispose()
                         Graphs.Add(NewChart)
-                        TitleStr &= "<td" & GridCols(I2 - 1).Align & "><img src=""" & NewChart._filename & """></td>"
+                        TitleStr &= "<td" & GridCols(I2 - 1).Align & "><img src=""" & NewChart._Filename & """></td>"
                     Else
                         TitleStr &= "<td" & GridCols(I2 - 1).Align & ">"
                         If HasHyperlink Then
@@ -296,7 +296,7 @@ Public Class HTMLUtil
 
     Private Function AutoTransform(ByVal ColName As String, ByVal Value As String) As String
         Dim Tmp As String = HtmlEncode(Value)
-        Dim TmpStr
+        Dim TmpStr As String
         Dim Email As Email
 
         Try
@@ -334,11 +334,11 @@ Public Class TableProperties
     Private _TableTitles() As String
     Public TableNumber As Integer
     Public WriteOnly Property TableTitles()
-        Set(ByVal account)
+        Set(ByVal Value)
             Try
                 ' Titles are separated by "||". For example, "Sales||Costs" gives "Sales" to table
                 ' 1 and "Costs" to table 2.
-                _TableTitles = Split(account, "||")
+                _TableTitles = Split(Value, "||")
             Catch ex As Exception
                 _TableTitles = Nothing
             End Try

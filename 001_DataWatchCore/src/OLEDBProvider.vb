@@ -22,7 +22,7 @@ Public Class OLEDBProvider
     ''' </summary>
     Public Sub New(ByVal Code As String, ByVal name As String)
         Me.m_Code = Code
-        Me.m_name = name
+        Me.m_Name = name
     End Sub
 
     Public Property Code() As String

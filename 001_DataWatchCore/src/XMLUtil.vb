@@ -9,18 +9,16 @@ Public Class XMLUtil
 
     Friend Function FullFilename() As String
         Dim fileU As New FileUtil
-        Dim VRet As String
-        VRet = fileU.GetBinFolderFullFilename("emails.xml")
-        Return VRet
+        Return fileU.GetBinFolderFullFilename("emails.xml")
     End Function
 
     Function LoadFile() As NewDataSet
         Dim reader As TextReader = New StreamReader(FullFilename)
         Dim RootAttributes As New System.Xml.Serialization.XmlRootAttribute("connections")
-        Dim DS As New System.Xml.Serialization.XmlSerializer(GetType(NewDataSet), RootAttributes)
+        Dim Serializer As New System.Xml.Serialization.XmlSerializer(GetType(NewDataSet), RootAttributes)
         Dim objects As NewDataSet
         Try
-            objects = DS.Deserialize(reader)
+            objects = Serializer.Deserialize(reader)
         Finally
             reader.Close()
         End Try
