@@ -6,10 +6,10 @@ Module Startup
     '   the DataWatch.frmMain class.
 
     <STAThread()> Sub Main()
-        Dim frmConductor As DataWatchCore.Conductor = New DataWatchCore.Conductor
+        Dim oConductor As DataWatchCore.Conductor = New DataWatchCore.Conductor
         ' Run returns only when the program ends, so the release below happens at shutdown.
-        frmConductor.Run()
-        frmConductor = Nothing
+        oConductor.Run()
+        oConductor = Nothing
     End Sub
 
 End Module
