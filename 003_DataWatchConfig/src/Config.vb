@@ -78,13 +78,13 @@ Public Class Config
 
         Dim bProblem As Boolean = False
 
-        ' This local variable hides the WithEvents field moXML, so Progress events raised while
-        ' loading never reach ProgressValidate.
-        Dim moXML As New XMLUtil
+        ' A local XMLUtil, not the WithEvents field moXML, so Progress events raised while loading
+        ' never reach ProgressValidate.
+        Dim oXML As New XMLUtil
 
         Try
             ' Any exception ends up here, not only read errors, and the form then refuses to load.
-            m_oObjects = moXML.LoadFile()
+            m_oObjects = oXML.LoadFile()
         Catch exIO As Exception
             Dim sMsg As String = "Unable to read emails.xml configuration file.  Details of error are below.  Either manually fix file or overwrite with pristine copy."
             sMsg &= vbCrLf & exIO.Message
@@ -112,7 +112,7 @@ Public Class Config
     ''' </summary>
     Private Function LoadTree(ByRef myTreeView As TreeView) As Boolean
 
-        Dim bAnomolousRootConnection As Boolean
+        Dim bInternalConnection As Boolean
 
         ' The rebuild discards the current tree selection. The m_oCurrent* fields keep their
         ' previous rows.
@@ -139,10 +139,10 @@ Public Class Config
                 sName = oConn.ID
                 ' ID throws when the column is null. A null ID is treated like a blank one and
                 ' gets a numbered fallback label.
-                bAnomolousRootConnection = (sName = "@#$_internal_$#@")
+                bInternalConnection = (sName = "@#$_internal_$#@")
             Catch ex As Exception
                 sName = ""
-                bAnomolousRootConnection = False
+                bInternalConnection = False
             End Try
 
             If Trim(sName) = "" Then
@@ -151,7 +151,7 @@ Public Class Config
 
             ' The internal connection is neither shown nor counted, so the fallback labels of the
             ' visible connections stay numbered 1, 2, 3.
-            If bAnomolousRootConnection Then
+            If bInternalConnection Then
                 nConnCount -= 1
                 LoadTree = True
             Else
@@ -286,16 +286,16 @@ Public Class Config
 
 #Region " Msg Nodes "
 
-    Public Sub LoadMainMenu(ByRef myContextMenu As ContextMenu, ByRef EmailNode As TreeNode, ByVal X As Integer, ByVal Y As Integer)
+    Public Sub LoadMainMenu(ByRef myContextMenu As ContextMenu, ByRef MainNode As TreeNode, ByVal X As Integer, ByVal Y As Integer)
         ' Right-clicking does not move the TreeView selection by itself. Selecting the node here
         ' makes the later edit and delete actions, which work on TreeView1.SelectedNode, act on
         ' the node that was clicked.
-        EmailNode.TreeView.SelectedNode = EmailNode
+        MainNode.TreeView.SelectedNode = MainNode
         With myContextMenu
             .MenuItems.Clear()
             .MenuItems.Add("Edit SMTP Properties...", AddressOf EditMainHandler)
             .MenuItems.Add("Add Connection...", AddressOf AddConnHandler)
-            .Show(EmailNode.TreeView, New Point(X, Y))
+            .Show(MainNode.TreeView, New Point(X, Y))
         End With
     End Sub
 
@@ -600,29 +600,29 @@ Public Class Config
 
             If .ShowDialog() = DialogResult.OK Then
 
-                Dim oSeriesTable As NewDataSet.graphDataTable = m_oObjects.graph
-                Dim oSeriesRow As NewDataSet.graphRow = oSeriesTable.NewgraphRow
+                Dim oGraphTable As NewDataSet.graphDataTable = m_oObjects.graph
+                Dim oGraphRow As NewDataSet.graphRow = oGraphTable.NewgraphRow
 
-                oSeriesRow.emailRow = m_oCurrentEmailNode
+                oGraphRow.emailRow = m_oCurrentEmailNode
 
-                oSeriesRow.enabled = IIf(.chkEnabled.Checked, "yes", "no")
-                oSeriesRow.ID = .txtGraphName.Text
+                oGraphRow.enabled = IIf(.chkEnabled.Checked, "yes", "no")
+                oGraphRow.ID = .txtGraphName.Text
                 ' The NumericUpDown value is a Decimal and is converted to the Int64 column type.
-                oSeriesRow.tableNumber = Convert.ToInt64(.nudTable.Value)
-                oSeriesRow.location = .cboLocation.Text
+                oGraphRow.tableNumber = Convert.ToInt64(.nudTable.Value)
+                oGraphRow.location = .cboLocation.Text
                 ' Height and width are stored as text, exactly as typed.
-                oSeriesRow.height = .txtHeight.Text
-                oSeriesRow.width = .txtWidth.Text
-                oSeriesRow.xAxisColumn = .txtXCol.Text
+                oGraphRow.height = .txtHeight.Text
+                oGraphRow.width = .txtWidth.Text
+                oGraphRow.xAxisColumn = .txtXCol.Text
                 ' The chart's appearance is stored as serialized text. EditGraph restores it with
                 ' RestoreChartAppearance and compares it as a string.
-                oSeriesRow.appearanceXML = oGraphUtil.GetChartAppearance(frmGraph.Chart1)
+                oGraphRow.appearanceXML = oGraphUtil.GetChartAppearance(frmGraph.Chart1)
 
                 ' The graph row is added to its table before ResyncSeries, so the new series rows
                 ' get a parent that is already in the data set.
-                oSeriesTable.AddgraphRow(oSeriesRow)
+                oGraphTable.AddgraphRow(oGraphRow)
 
-                ResyncSeries(frmGraph, oSeriesRow)
+                ResyncSeries(frmGraph, oGraphRow)
 
                 LoadTree(TreeView1)
                 RecalcButtons(True)
@@ -1329,10 +1329,10 @@ Public Class Config
 
     Private Function SaveFile() As Boolean
 
-        Dim moXML As New XMLUtil
+        Dim oXML As New XMLUtil
 
         Try
-            moXML.SaveFile(m_oObjects)
+            oXML.SaveFile(m_oObjects)
             ' Committing after a successful write clears both HasChanges and the force flag, so
             ' Save turns off and Run turns on. A failed save leaves both as they were.
             m_oObjects.AcceptChanges()
@@ -1755,7 +1755,7 @@ Public Class Config
         Process.Start("notepad.exe", "readme.txt")
     End Sub
 
-    Private Sub mitmOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuiOptions.Click
+    Private Sub mnuiOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuiOptions.Click
         Dim frmOptions As New Options
         frmOptions.ShowDialog()
         frmOptions = Nothing
@@ -1767,7 +1767,7 @@ Public Class Config
         frmAbout = Nothing
     End Sub
 
-#Region " Ribbon controls "
+#Region " Toolbar controls "
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
 
@@ -1825,7 +1825,7 @@ Public Class Config
         EditMain()
     End Sub
 
-    Private Sub mnuiConn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuiAddConn.Click
+    Private Sub mnuiAddConn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuiAddConn.Click
         AddConn()
     End Sub
 

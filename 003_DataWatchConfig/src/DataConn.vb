@@ -109,12 +109,12 @@ Public Class DataConn
             ' the advanced options. This includes the empty piece after a final ';', so a
             ' non-empty advanced string ends with an extra ';'. A Nothing m_sConn throws,
             ' and the catch leaves the designer defaults in place.
-            Dim s() As String = m_sConn.Split(";")
-            Dim ss As String
-            Dim ssDivided() As String
-            For Each ss In s
-                ssDivided = ss.Split(New Char() {"="c}, 2)
-                If ssDivided.Length > 1 Then
+            Dim sPairs() As String = m_sConn.Split(";")
+            Dim sPair As String
+            Dim sKeyValue() As String
+            For Each sPair In sPairs
+                sKeyValue = sPair.Split(New Char() {"="c}, 2)
+                If sKeyValue.Length > 1 Then
                     ' The branch follows m_sType. Keys that have no box of their own are kept
                     ' as advanced options. For an unknown type, every key=value pair is dropped.
                     Select Case LCase(m_sType)
@@ -122,13 +122,13 @@ Public Class DataConn
                             ' The name box is filled only when the string has at least one
                             ' key=value pair.
                             txtConnName.Text = m_sConnName
-                            Select Case LCase(ssDivided(0))
+                            Select Case LCase(sKeyValue(0))
                                 Case "server"
-                                    txtServer.Text = ssDivided(1)
+                                    txtServer.Text = sKeyValue(1)
                                 Case "database"
-                                    cboDatabase.Text = ssDivided(1)
+                                    cboDatabase.Text = sKeyValue(1)
                                 Case "trusted_connection", "integrated security"
-                                    Select Case LCase(ssDivided(1))
+                                    Select Case LCase(sKeyValue(1))
                                         ' These values leave radNT checked as the designer set
                                         ' it. Any other value checks radNonNT, which enables
                                         ' the user and password boxes.
@@ -137,30 +137,30 @@ Public Class DataConn
                                             radNonNT.Checked = True
                                     End Select
                                 Case "user id"
-                                    txtUser.Text = ssDivided(1)
+                                    txtUser.Text = sKeyValue(1)
                                 Case "password", "pwd"
-                                    txtPassword.Text = ssDivided(1)
+                                    txtPassword.Text = sKeyValue(1)
                                 Case Else
-                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & ss
+                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & sPair
                             End Select
                         Case "odbc"
                             txtConnNameODBC.Text = m_sConnName
-                            Select Case LCase(ssDivided(0))
+                            Select Case LCase(sKeyValue(0))
                                 Case "dsn"
-                                    txtDSN.Text = ssDivided(1)
+                                    txtDSN.Text = sKeyValue(1)
                                 Case "uid"
-                                    txtUserODBC.Text = ssDivided(1)
+                                    txtUserODBC.Text = sKeyValue(1)
                                 Case "pwd"
-                                    txtPasswordODBC.Text = ssDivided(1)
+                                    txtPasswordODBC.Text = sKeyValue(1)
                                 Case Else
-                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & ss
+                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & sPair
                             End Select
                         Case "oledb"
                             txtConnNameOLEDB.Text = m_sConnName
-                            Select Case LCase(ssDivided(0))
+                            Select Case LCase(sKeyValue(0))
                                 Case "provider"
-                                    txtProviderOLEDB.Text = ssDivided(1)
-                                    Select Case LCase(ssDivided(1))
+                                    txtProviderOLEDB.Text = sKeyValue(1)
+                                    Select Case LCase(sKeyValue(1))
                                         Case ""
                                             ' "Other" is always the last combo item. Setting
                                             ' SelectedIndex raises SelectedValueChanged, and
@@ -180,7 +180,7 @@ Public Class DataConn
                                                 ' reading Length throws here. The catch then leaves
                                                 ' bFound False, so "Other" is selected.
                                                 For i = 1 To m_OleDBProviders.Length
-                                                    If LCase(m_OleDBProviders(i - 1).Key) = LCase(ssDivided(1)) Then
+                                                    If LCase(m_OleDBProviders(i - 1).Key) = LCase(sKeyValue(1)) Then
                                                         cboTypeOLEDB.SelectedIndex = i - 1
                                                         bFound = True
                                                         Exit For
@@ -195,24 +195,24 @@ Public Class DataConn
                                     End Select
 
                                 Case "data source"
-                                    txtFilenameOLEDB.Text = ssDivided(1)
+                                    txtFilenameOLEDB.Text = sKeyValue(1)
                                 Case "user id"
-                                    txtUserOLEDB.Text = ssDivided(1)
+                                    txtUserOLEDB.Text = sKeyValue(1)
                                 Case "password"
-                                    txtPasswordOLEDB.Text = ssDivided(1)
+                                    txtPasswordOLEDB.Text = sKeyValue(1)
                                     ' An empty "password=" entry checks the blank box. That
                                     ' clears and disables the password field, so
                                     ' SerializeOLEDB writes "password=;" again.
-                                    If ssDivided(1) = "" Then
+                                    If sKeyValue(1) = "" Then
                                         chkBlankOLEDB.Checked = True
                                     End If
                                 Case Else
-                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & ss
+                                    sAdvanced &= IIf(sAdvanced = "", "", ";") & sPair
                             End Select
 
                     End Select
                 Else
-                    sAdvanced &= IIf(sAdvanced = "", "", ";") & ss
+                    sAdvanced &= IIf(sAdvanced = "", "", ";") & sPair
                 End If
             Next
             'deal with advanced
@@ -393,7 +393,7 @@ Public Class DataConn
     End Sub
 
 
-    Private Sub cboType_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTypeOLEDB.SelectedValueChanged
+    Private Sub cboTypeOLEDB_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTypeOLEDB.SelectedValueChanged
         RecalcControls()
     End Sub
     Public Sub RecalcControls()
@@ -450,8 +450,8 @@ Public Class DataConn
     ''' type is saved. Cancel keeps the earlier text.
     ''' </summary>
     Public Sub AdvancedHandler()
-        Dim a As Advanced = New Advanced
-        With a
+        Dim frmAdvanced As Advanced = New Advanced
+        With frmAdvanced
             .txtAdvanced.Text = m_sAdvanced
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 m_sAdvanced = .txtAdvanced.Text

@@ -243,19 +243,19 @@ Public Class Email
         ' An unset sError is Nothing, and VB treats Nothing as equal to "", so no exception means
         ' success.
         If sError = "" Then
-            Dim [of] As New PreviewData
-            [of].m_dsData = oData
-            [of].ShowDialog()
+            Dim frmPreview As New PreviewData
+            frmPreview.m_dsData = oData
+            frmPreview.ShowDialog()
         Else
             MsgBox("Error running query: " & vbCrLf & sError)
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBGColor.Click
+    Private Sub btnBGColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBGColor.Click
         If Me.ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Each channel is padded to two hex digits. For example, R=255, G=128, B=10 gives
             ' "#FF800A".
-            Me.txtBGColor.Text = "#" & Hex(Me.ColorDialog1.Color.R.ToString).PadLeft(2, "0"c) & Hex(Me.ColorDialog1.Color.G.ToString).PadLeft(2, "0"c) & Hex(Me.ColorDialog1.Color.B.ToString).PadLeft(2, "0"c)
+            Me.txtBGColor.Text = "#" & Hex(Me.ColorDialog1.Color.R).PadLeft(2, "0"c) & Hex(Me.ColorDialog1.Color.G).PadLeft(2, "0"c) & Hex(Me.ColorDialog1.Color.B).PadLeft(2, "0"c)
         End If
     End Sub
 

@@ -25,9 +25,9 @@ Public Class Graph
 
 
     Private Sub btnWizard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWizard.Click
-        Dim sdr As New Dundas.Charting.Wizard.DundasChartWizardForm
-        sdr.SetChartControl(Chart1, True)
-        sdr.ShowDialog(Me)
+        Dim frmWizard As New Dundas.Charting.Wizard.DundasChartWizardForm
+        frmWizard.SetChartControl(Chart1, True)
+        frmWizard.ShowDialog(Me)
     End Sub
 
     Friend m_bSeriesChanged As Boolean = False
@@ -113,20 +113,20 @@ Public Class Graph
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim nIndex, nIndex2 As Integer
+        Dim nIndex, nDeleteIndex As Integer
         Dim oSeries() As Series
 
         Try
             ' With nothing selected, SelectedIndex is -1 and RemoveAt throws, so the catch leaves
             ' both the list and the array unchanged.
-            nIndex2 = lstSeries.SelectedIndex
-            lstSeries.Items.RemoveAt(nIndex2)
+            nDeleteIndex = lstSeries.SelectedIndex
+            lstSeries.Items.RemoveAt(nDeleteIndex)
 
             ' Builds an array one shorter, shifting entries after the removed index down. With 3
             ' series, deleting index 1 gives new(0)=old(0), new(1)=old(2).
             ReDim oSeries(m_oSeries.Length - 2)
-            For nIndex = 0 To m_oSeries.Length - 1 - 1
-                If nIndex >= nIndex2 Then
+            For nIndex = 0 To m_oSeries.Length - 2
+                If nIndex >= nDeleteIndex Then
                     oSeries(nIndex) = m_oSeries(nIndex + 1)
                 Else
                     oSeries(nIndex) = m_oSeries(nIndex)
@@ -135,9 +135,9 @@ Public Class Graph
             m_oSeries = oSeries
             m_nSeriesCount -= 1
             ' A series in edit that is deleted leaves edit mode; one after the deleted series moves up.
-            If nIndex2 = m_nEditIndex Then
+            If nDeleteIndex = m_nEditIndex Then
                 m_bEditMode = False
-            ElseIf nIndex2 < m_nEditIndex Then
+            ElseIf nDeleteIndex < m_nEditIndex Then
                 m_nEditIndex -= 1
             End If
 
