@@ -71,7 +71,8 @@ Public Class ConfigTests
 
     <Fact>
     Public Sub SmtpPropertiesAreSavedWithTheirPasswordEncrypted()
-        Dim frm As Config = OpenWindow()
+        ' A file task's empty To loads as null, and the saved file must still read.
+        Dim frm As Config = OpenWindow("<email ID=""pub""><sql>SELECT customer FROM orders</sql><to type=""file""></to><pubPath>/tmp</pubPath></email>")
         Answers.Enqueue(Sub(f)
                             Dim dlg As RootNode = CType(f, RootNode)
                             dlg.txtFrom.Text = "reports@example.com"
