@@ -84,7 +84,7 @@ Public Class Conductor
 		Dim FreqType As String
 		Dim strTo As String
 
-		Dim ChartUti As New ChartUtil
+		Dim oChartUtil As New ChartUtil
 		nItemCount = 0
 		Dim connectionNode As XmlNode
 		Dim connectionNodes As XmlNodeList
@@ -102,7 +102,7 @@ Public Class Conductor
 		Dim reader As XmlTextReader
 		Dim tp As TableProperties
 		Dim xmlDoc As XmlDocument
-		Dim XMLUti As New XMLUtil
+		Dim oXMLUtil As New XMLUtil
 
 		moLog.Add("Start")
 
@@ -140,7 +140,7 @@ Public Class Conductor
 
 		' end licensing code
 
-		reader = New XmlTextReader(XMLUti.FullFilename())
+		reader = New XmlTextReader(oXMLUtil.FullFilename())
 
 		'create the xml from the file
 		xmlDoc = New XmlDocument
@@ -655,7 +655,7 @@ Public Class Conductor
 								Dim Charts As ArrayList
 								Dim sXLS_DL_Path As String
 								Dim sXML_DL_Path As String
-								Charts = ChartUti.GenerateGraphs(emailNode, MasterDataSet, moLog)
+								Charts = oChartUtil.GenerateGraphs(emailNode, MasterDataSet, moLog)
 
 								'add spread to collection
 								If bGoAhead And bSendXLS Then
@@ -701,7 +701,7 @@ Public Class Conductor
 											HTML = HTUtil.DataSettoHTML(MasterDataSet, bTotal, bAverage, pp, tp, Charts)
 										Else
 											moLog.Add("Running XSL transform")
-											HTML = XMLUti.Transform(MasterDataSet, XSLTransform, moLog)
+											HTML = oXMLUtil.Transform(MasterDataSet, XSLTransform, moLog)
 										End If
 									Catch exx As Exception
 										moLog.Add("Error: " & exx.Message)
