@@ -33,8 +33,8 @@ Public Class XMLUtil
         ' XmlRootAttribute in LoadFile expects. Only this exact opening tag text is removed.
         xml = Replace(xml, "<NewDataSet xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"">", "")
         xml = Replace(xml, "</NewDataSet>", "")
-        ' The wrapper declared xsi, so a null element's xsi:nil goes too. An empty To of a file or
-        ' FTP task is written as an empty element, and it reads back as null again.
+        ' The wrapper declared xsi, so xsi:nil goes too: a null element is written empty, which
+        ' reads back as null.
         xml = Replace(xml, " xsi:nil=""true""", "")
         ' GetXml returns no declaration, so one is added here to match the StreamWriter's default
         ' UTF-8 encoding.
